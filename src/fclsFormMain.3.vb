@@ -1,0 +1,4 @@
+Partial Public Class fclsFormMain
+    Inherits System.Windows.Forms.Form
+
+End Class
