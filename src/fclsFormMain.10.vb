@@ -899,15 +899,15 @@ Partial Public Class fclsFormMain
                 End With
 
                 'Deliberate wait of .2 secs
-                dblTimer = Timer + 0.2
+                dblTimer = DateAndTime.Timer + 0.2
                 ' Fixed 0.2 s busy wait with no message pumping, so the form does not repaint
                 ' during it.
-                Do Until Timer > dblTimer
+                Do Until DateAndTime.Timer > dblTimer
                 Loop
 
 
-                dblWaitTimer = Timer + 0.5
-                Do Until Timer > dblWaitTimer
+                dblWaitTimer = DateAndTime.Timer + 0.5
+                Do Until DateAndTime.Timer > dblWaitTimer
                     ' DoEvents lets queued events run, which is the only way gblnWaiting can
                     ' change inside this loop.
                     Application.DoEvents()

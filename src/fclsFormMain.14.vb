@@ -264,6 +264,13 @@ Partial Public Class fclsFormMain
 
         Call InitRead()
         gblnNeeded = True
+        ' ScaleFactor, which the defaults run, reads the firmware version as the drive jobs set it.
+        Select Case True
+            Case optVersionR.Checked
+                gstrVersion = "R"
+            Case optVersionS.Checked
+                gstrVersion = "S"
+        End Select
         mnuDefault.PerformClick()
         ' gstrModel is set after the default click, so any slider handlers raised by that click
         ' read its earlier value. Even under Option Compare Text, "8" matches neither "8v" nor

@@ -191,6 +191,10 @@ Partial Public Class fclsFormMain
 		InitWrite()
 	End Sub
 
+	Private Sub mnuDefault_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuDefault.Click
+		DefaultScreen()
+	End Sub
+
 	Dim intCRCCount As Integer
 	Dim intOtherCount As Integer
 	''' <summary>
