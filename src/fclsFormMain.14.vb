@@ -284,10 +284,10 @@ Partial Public Class fclsFormMain
             Call AllCurrentHsb(intIndex)
         Next
         Call ResetColor()
-        ' Chr builds characters 128 to 255 through the ANSI code page, and Encoding.Default writes
-        ' them back through the system ANSI code page. Such byte values therefore reach the port
-        ' unchanged. The SerialPort default, ASCII, would turn each of them into "?".
-        srlPort.Encoding = System.Text.Encoding.Default
+        ' Chr builds characters 128 to 255 through the ANSI code page of the current culture, and
+        ' this encoding writes them back through the same code page. Such byte values therefore
+        ' reach the port unchanged. The SerialPort default, ASCII, would turn each of them into "?".
+        srlPort.Encoding = System.Text.Encoding.GetEncoding(Globalization.CultureInfo.CurrentCulture.TextInfo.ANSICodePage)
     End Sub
     Private Sub hsbAccel_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles hsbAccel.ValueChanged
         Dim intValue As Integer
