@@ -54,6 +54,7 @@ Module DriveStub
             End Sub)
         thdReader.IsBackground = True
         thdReader.Start()
+        Console.Error.WriteLine("Drive ready: firmware " & args(0) & ", RS" & args(1) & ", unit ID " & args(2) & ".")
 
         ' A frame ends where the line goes quiet, or as soon as a binary frame has its full length.
         Dim bytChunk0() As Byte = Nothing
