@@ -204,6 +204,11 @@ Partial Public Class fclsFormMain
         StatusBar1.Panels(2).Text = "  Current Unit ID# " & txtIDNumber.Text & "   "
     End Sub
 
+    Private Sub txtIDNumber_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtIDNumber.Enter
+        ' The ID shown on entering the box is the one Leave puts back after an empty or refused entry.
+        gstrTemp = txtIDNumber.Text
+    End Sub
+
     Private Sub txtIDNumber_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtIDNumber.Leave
         'Limits ID numbers
         Dim strVersion As String = ""
