@@ -848,6 +848,8 @@ Partial Public Class fclsFormMain
             End If
 
             gblnOkCRC = False
+            ' The reply is a binary frame, so DataReceived checks its CRC whoever called.
+            gblnVersionS = True
 
             ' Set before the write so it can be cleared while waiting, ending the 0.5 s wait
             ' early.

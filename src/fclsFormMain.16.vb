@@ -266,9 +266,10 @@ Partial Public Class fclsFormMain
     'Faults
 #Region "Faults"
     ''' <summary>
-    ''' Changing tabs stops the drive monitor.
+    ''' Changing tabs stops the drive monitor. Leave comes while the monitor tab, and so its Stop
+    ''' button, is still shown; by SelectedIndexChanged it is hidden and PerformClick does nothing.
     ''' </summary>
-    Private Sub TabControl1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TabControl1.SelectedIndexChanged
+    Private Sub TabControl1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TabControl1.SelectedIndexChanged, tpgMonDrive.Leave
         btnMonStop.PerformClick()
     End Sub
 
@@ -726,10 +727,10 @@ Partial Public Class fclsFormMain
                 gblnOkCRC = False
             Else
                 gblnOkCRC = True
-                ' gblnWaiting is cleared only on a CRC match. A mismatched reply leaves it set and
-                ' gblnOkCRC False.
-                gblnWaiting = False
             End If
+            ' A reply has come either way. With gblnOkCRC False, WaitOKCRC counts it as a CRC
+            ' failure rather than a timeout.
+            gblnWaiting = False
         End If
     End Sub
 

@@ -118,4 +118,217 @@ Public Class DriveSTests
                     End Sub)
     End Sub
 
+    <Fact>
+    Public Sub Stored_extend_and_retract_positions_download_and_upload()
+        Harness.Run(Sub(h)
+                        h.StartDrive("S", "485")
+                        Dim f As fclsFormMain = h.Show()
+                        f.TabControl1.SelectedTab = f.tpgHoming
+                        f.hsbPositionExt.Value = 3000
+                        f.hsbPositionRet.Value = 700
+                        f.btnSendPosExt.PerformClick()
+                        f.btnSendPosRet.PerformClick()
+                        f.hsbPositionExt.Value = 1
+                        f.hsbPositionRet.Value = 1
+                        f.btnReadPosExt.PerformClick()
+                        f.btnReadPosRet.PerformClick()
+                        Assert.Equal(3000, f.hsbPositionExt.Value)
+                        Assert.Equal(700, f.hsbPositionRet.Value)
+                        Assert.Empty(h.Boxes)
+                    End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub LVDT_extend_and_retract_readings_come_from_the_unit_moved_to_each_end()
+        Harness.Run(Sub(h)
+                        h.StartDrive("S", "232")
+                        Dim f As fclsFormMain = h.Show()
+                        f.TabControl1.SelectedTab = f.tpgHoming
+                        f.btnReadLVDTExt.PerformClick()
+                        f.btnReadLVDTRet.PerformClick()
+                        Assert.Equal("0DAC", f.lblPositionExt.Text)
+                        Assert.Equal("0258", f.lblPositionRet.Text)
+                        Assert.Empty(h.Boxes)
+                    End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Reference_source_downloads_and_uploads()
+        Harness.Run(Sub(h)
+                        h.StartDrive("S", "485")
+                        Dim f As fclsFormMain = h.Show()
+                        f.TabControl1.SelectedTab = f.tpgCommand
+                        f.hsbPositionSer.Value = 2000
+                        f.btnSendRefSource.PerformClick()
+                        f.hsbPositionSer.Value = 818
+                        f.btnReadRefSource.PerformClick()
+                        Assert.Equal(2000, f.hsbPositionSer.Value)
+                        Assert.Equal(Color.White, f.lblPositionSer.BackColor)
+                    End Sub)
+    End Sub
+
+    Private Shared Function FaultHistory(ByVal datWhen As Date, ByVal intFirstCount As Integer) As String
+        Dim strHistory As String = Chr(datWhen.DayOfWeek) & Chr(datWhen.Day) & Chr(0) & Chr(datWhen.Month) &
+            Chr(datWhen.Year \ 256) & Chr(datWhen.Year Mod 256) & Chr(datWhen.Hour) & Chr(datWhen.Minute)
+        For intCount As Integer = intFirstCount To intFirstCount + 8
+            strHistory &= Chr(0) & Chr(intCount)
+        Next
+        Return strHistory
+    End Function
+
+    <Fact>
+    Public Sub Read_fault_occurrences_shows_the_units_history()
+        Harness.Run(Sub(h)
+                        h.StartDrive("S", "485")
+                        Dim f As fclsFormMain = h.Show()
+                        f.OmniSend(48, 13, FaultHistory(#3/5/2019 2:07:00 PM#, 1))
+                        Assert.Equal(">>Download successful.", f.lblMainStatus.Text)
+                        f.TabControl1.SelectedTab = f.tpgFault
+                        f.btnReadFaultOc.PerformClick()
+                        Assert.Equal("Tuesday  March 5, 2019", f.lblDate.Text)
+                        Assert.Equal("14:07", f.lblTime.Text)
+                        Assert.Equal("Over current               3", f.lstFaultOc.Items(2))
+                        Assert.Equal("Overload                   9", f.lstFaultOc.Items(8))
+                    End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Reset_fault_occurrences_writes_today_and_zero_counts()
+        Harness.Run(Sub(h)
+                        h.StartDrive("S", "232")
+                        Dim f As fclsFormMain = h.Show()
+                        f.OmniSend(48, 13, FaultHistory(#3/5/2019 2:07:00 PM#, 1))
+                        Assert.Equal(">>Download successful.", f.lblMainStatus.Text)
+                        f.TabControl1.SelectedTab = f.tpgFault
+                        f.btnResetFaultOc.PerformClick()
+                        Assert.EndsWith(Date.Today.Day & ", " & Date.Today.Year, f.lblDate.Text)
+                        Assert.All(f.lstFaultOc.Items.Cast(Of String)(), Sub(strItem) Assert.EndsWith(" 0", strItem))
+                        Assert.True(f.mnuIDPrompt.Checked)
+                        Assert.Equal({"Fault occurence: Communicate using the current ID number?"}, h.Boxes)
+                    End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Monitor_polls_until_stopped_and_the_peaks_reset()
+        Harness.Run(Sub(h)
+                        h.StartDrive("S", "485")
+                        Dim f As fclsFormMain = h.Show()
+                        f.TabControl1.SelectedTab = f.tpgMonDrive
+                        ' The unit moves an eighth of the way to its reference (819) on each poll.
+                        h.When(Function() f.lblAbsPos.Text = "819", Sub() f.btnMonStop.PerformClick())
+                        f.btnMonStart.PerformClick()
+                        Assert.Empty(h.Boxes)
+                        Assert.Equal("0.99", f.lblLVDTPos.Text)
+                        Assert.Equal("04", f.lblFCode.Text)
+                        Assert.Equal(Color.Red, f.lblLiteStop.BackColor)
+                        Assert.True(f.btnMonStart.Enabled)
+                        Assert.NotEqual("00.00", f.lblPeakPlus.Text)
+                        f.btnResetPlus.PerformClick()
+                        f.btnResetMinus.PerformClick()
+                        Assert.Equal("00.00", f.lblPeakPlus.Text)
+                        Assert.Equal("-00.00", f.lblPeakMinus.Text)
+                    End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Monitor_stops_when_another_tab_is_chosen()
+        Harness.Run(Sub(h)
+                        h.StartDrive("S", "485")
+                        Dim f As fclsFormMain = h.Show()
+                        f.TabControl1.SelectedTab = f.tpgMonDrive
+                        Dim blnForced As Boolean
+                        h.When(Function() f.lblAbsPos.Text <> "0", Sub() f.TabControl1.SelectedTab = f.tpgFault)
+                        h.When(Function() f.TabControl1.SelectedTab Is f.tpgFault AndAlso f.btnMonStop.Enabled,
+                               Sub()
+                                   h.When(Function() True, Sub()
+                                                               blnForced = f.btnMonStop.Enabled
+                                                               f.gblnStopped = True
+                                                           End Sub)
+                               End Sub)
+                        f.btnMonStart.Focus()
+                        f.btnMonStart.PerformClick()
+                        Assert.False(blnForced)
+                        Assert.True(f.btnMonStart.Enabled)
+                    End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Double_clicking_a_changed_value_sends_that_setting_alone()
+        Harness.Run(Sub(h)
+                        h.StartDrive("S", "485")
+                        Dim f As fclsFormMain = h.Show()
+                        Dim objSettings As New Dictionary(Of ScrollBar, Label) From {
+                            {f.hsbAccel, f.lblAccel}, {f.hsbCurrentHome, f.lblCurrentHome}, {f.hsbCurrentPeak, f.lblCurrentPeak},
+                            {f.hsbCurrentSeat, f.lblCurrentSeat}, {f.hsbCutoffLT, f.lblCutoffLT}, {f.hsbCutoffUT, f.lblCutoffUT},
+                            {f.hsbDeadband, f.lblDeadband}, {f.hsbFaultDelay, f.lblFaultDelay}, {f.hsbFollowError, f.lblFollowError},
+                            {f.hsbGainDerv, f.lblGainDerv}, {f.hsbGainIntg, f.lblGainIntg}, {f.hsbGainProp, f.lblGainProp}}
+                        For Each kvpSetting In objSettings
+                            kvpSetting.Key.Value = kvpSetting.Key.Value \ 2 + 7
+                            Assert.Equal(Color.Yellow, kvpSetting.Value.BackColor)
+                            Harness.DoubleClick(kvpSetting.Value)
+                            Assert.Equal(Color.White, kvpSetting.Value.BackColor)
+                        Next
+                        Dim objSent = objSettings.Keys.ToDictionary(Function(hsb) hsb, Function(hsb) hsb.Value)
+                        f.mnuDefault.PerformClick()
+                        f.TabControl1.SelectedTab = f.tpgUDLoad
+                        f.btnRead.PerformClick()
+                        For Each kvpSent In objSent
+                            Assert.Equal(kvpSent.Value, kvpSent.Key.Value)
+                        Next
+                    End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub CRC16_is_the_Modbus_CRC()
+        Harness.Run(Sub(h)
+                        Dim f As fclsFormMain = h.Show()
+                        Dim strCrc As String = ""
+                        f.CRC16(Chr(1) & Chr(3) & Chr(0) & Chr(0) & Chr(0) & Chr(10), strCrc)
+                        Assert.Equal(Chr(&HC5) & Chr(&HCD), strCrc)
+                    End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub A_reply_with_a_bad_CRC_is_refused_and_reported()
+        Harness.Run(Sub(h)
+                        h.StartPeer("485", Function(strFrame) If(strFrame.Length = 8, Chr(&H99) & Chr(3) & Chr(4) & Chr(0) & Chr(5) & "3S" & Chr(0) & Chr(0), Nothing))
+                        Dim f As fclsFormMain = h.Show()
+                        f.mnuAutoDetect.Checked = False
+                        f.TabControl1.SelectedTab = f.tpgUDLoad
+                        f.btnReadIDNum.PerformClick()
+                        Assert.Equal("Communication Status: CRC checksum failure.", h.Boxes.Last())
+                        Assert.Equal("<<Communication failure.", f.lblMainStatus.Text)
+                        Assert.Equal("99", f.txtIDNumber.Text)
+                    End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub With_no_unit_answering_the_job_ends_in_a_message_and_the_window_stays_usable()
+        Harness.Run(Sub(h)
+                        h.StartPeer("485", Function(strFrame) Nothing)
+                        Dim f As fclsFormMain = h.Show()
+                        f.mnuAutoDetect.Checked = False
+                        f.TabControl1.SelectedTab = f.tpgUDLoad
+                        f.btnRead.PerformClick()
+                        Assert.Equal("Communication Status: Unit has stopped reponding.", h.Boxes.Last())
+                        Assert.False(f.srlPort.IsOpen)
+                        Assert.True(f.btnRead.Enabled)
+                        f.mnuAutoDetect.Checked = True
+                        f.btnRead.PerformClick()
+                        Assert.StartsWith("Auto-Detect - failed: Unit is not responding.", h.Boxes.Last())
+                    End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub A_port_that_is_not_there_is_reported_by_the_error_trap()
+        Harness.Run(Sub(h)
+                        Dim f As fclsFormMain = h.Show()
+                        f.TabControl1.SelectedTab = f.tpgUDLoad
+                        f.btnRead.PerformClick()
+                        Assert.StartsWith("General Error: Error #57", h.Boxes(1))
+                        Assert.Contains("COM1", h.Boxes(1))
+                        Assert.False(f.srlPort.IsOpen)
+                    End Sub)
+    End Sub
+
 End Class

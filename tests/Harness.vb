@@ -18,6 +18,7 @@ Public NotInheritable Class Harness
     Private Shared ReadOnly Work As New BlockingCollection(Of Action)
     Private Shared ReadOnly UiThread As Thread = StartUiThread()
     Private Shared ReadOnly Stubs As String = FindStubs()
+    Private Shared Stuck As Boolean
 
     Public ReadOnly Folder As String
     Public Form As fclsFormMain
@@ -51,21 +52,24 @@ Public NotInheritable Class Harness
     ''' Runs body with a new harness on the window thread, and cleans up after it.
     ''' </summary>
     Public Shared Sub Run(ByVal body As Action(Of Harness))
+        If Stuck Then Throw New InvalidOperationException("An earlier test left the window thread stuck.")
         Dim excFailure As Exception = Nothing
-        Using evtDone As New ManualResetEventSlim
-            Work.Add(Sub()
-                         Try
-                             Using h As New Harness()
-                                 body(h)
-                             End Using
-                         Catch ex As Exception
-                             excFailure = ex
-                         Finally
-                             evtDone.Set()
-                         End Try
-                     End Sub)
-            evtDone.Wait()
-        End Using
+        Dim evtDone As New ManualResetEventSlim
+        Work.Add(Sub()
+                     Try
+                         Using h As New Harness()
+                             body(h)
+                         End Using
+                     Catch ex As Exception
+                         excFailure = ex
+                     Finally
+                         evtDone.Set()
+                     End Try
+                 End Sub)
+        If Not evtDone.Wait(TimeSpan.FromMinutes(2)) Then
+            Stuck = True
+            Throw New TimeoutException("The test did not end within two minutes.")
+        End If
         If excFailure IsNot Nothing Then ExceptionDispatchInfo.Capture(excFailure).Throw()
     End Sub
 
