@@ -195,7 +195,7 @@ Partial Public Class fclsFormMain
         bytTemp1 = Asc(gstrPar(20).Substring(3, 1))
         bytTemp2 = Asc(gstrPar(20).Substring(4, 1))
         If bytTemp1 > &H7F Then
-            hsbOffsetHome.Value = bytTemp1 * 256 + bytTemp2 - 65535
+            hsbOffsetHome.Value = bytTemp1 * 256 + bytTemp2 - 65536
         Else
             hsbOffsetHome.Value = bytTemp1 * 256 + bytTemp2
         End If
