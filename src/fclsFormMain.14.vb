@@ -808,5 +808,48 @@ Partial Public Class fclsFormMain
         lblGainProp.BackColor = Color.White
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
     End Sub
+    ''' <summary>
+    ''' Sends one setting: version S its register (DataDownload's order), version R its parameter
+    ''' (OldDataDL's numbering) through SingleSend.
+    ''' </summary>
+    Private Sub lblSpdExt_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles lblSpdExt.DoubleClick, lblSpdHome.DoubleClick, lblSpdMoveLOR.DoubleClick, lblSpdRet.DoubleClick, lblPositionEmg.DoubleClick, lblPwrOnDelay.DoubleClick, lblGainScale.DoubleClick, lblOffset.DoubleClick, lblOffsetHome.DoubleClick
+        Dim lblSetting As Label = CType(sender, Label)
+        Dim bytRegister As Byte
+        Dim intIndex As Integer
+        Dim strData As String = ""
+        If lblSetting.BackColor = Color.White Then Exit Sub
+        Select Case True
+            Case sender Is lblOffset
+                ' The low 16 bits, high byte first, as DataDownload sends a negative offset.
+                bytRegister = 4 : intIndex = 8 : strData = CharData(hsbOffset.Value And &HFFFF)
+            Case sender Is lblOffsetHome
+                bytRegister = 7 : intIndex = 20 : strData = CharData(hsbOffsetHome.Value And &HFFFF)
+            Case sender Is lblGainScale
+                bytRegister = 11 : intIndex = 3 : strData = vbNullChar + Chr(hsbGainScale.Value)
+            Case sender Is lblSpdExt
+                bytRegister = 12 : intIndex = 2 : strData = CharData(hsbSpdExt.Value)
+            Case sender Is lblSpdHome
+                bytRegister = 14 : intIndex = 5 : strData = CharData(hsbSpdHome.Value)
+            Case sender Is lblSpdMoveLOR
+                bytRegister = 18 : intIndex = 10 : strData = CharData(hsbSpdMoveLOR.Value)
+            Case sender Is lblSpdRet
+                bytRegister = 19 : intIndex = 11 : strData = CharData(hsbSpdRet.Value)
+            Case sender Is lblPositionEmg
+                bytRegister = 23 : intIndex = 25 : strData = CharData(hsbPositionEmg.Value)
+            Case sender Is lblPwrOnDelay
+                bytRegister = 24 : intIndex = 21 : strData = CharData(hsbPwrOnDelay.Value)
+        End Select
+        System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
+        gblnSent = False
+        Select Case True
+            Case optVersionS.Checked 'version S is checked
+                Call OmniSend(bytRegister, 1, strData)
+            Case optVersionR.Checked
+                Call SingleSend(intIndex)
+        End Select
+        If gblnSent = False Then Exit Sub
+        lblSetting.BackColor = Color.White
+        System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
+    End Sub
 
 End Class

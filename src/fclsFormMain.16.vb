@@ -673,10 +673,53 @@ Partial Public Class fclsFormMain
             .BackColor = Color.Silver
         End With
     End Sub
+
+    Private Sub opt4maExt_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles opt4maExt.Click, opt4maRet.Click, optFailDisengage.Click, optFailExt.Click, optFailHold.Click, optFailRet.Click, optHomeExt.Click, optHomeRet.Click, optHomeLVDT.Click, optHomeLimit.Click, optHomeStall.Click, optHomeStallLimit.Click, optFollow10v.Click, optFollow420.Click
+        ChangeIndicator()
+        Select Case True
+            Case CType(sender, Control).Parent Is gpbHomeMode
+                ' The other home modes undo what optUseLVDT_Click set.
+                optUseLVDT.BackColor = Color.Silver
+                optHomeStallLimit.BackColor = Color.Silver
+                optHomeLimit.BackColor = Color.Silver
+                optHomeStall.BackColor = Color.Silver
+                optHomeLVDT.BackColor = Color.Silver
+                chkResZero.Enabled = True
+            Case sender Is optFollow10v, sender Is optFollow420
+                ' The reference position rests at 0 under 10 V and at 818 under 4-20 mA, the only
+                ' values at which hsbPositionSer_ValueChanged lets the source change again.
+                With hsbPositionSer
+                    .Minimum = If(optFollow10v.Checked, 0, 818)
+                    .Value = .Minimum
+                End With
+                ' The cutoff and emergency position labels read the source too.
+                hsbCutoffLT_ValueChanged(hsbCutoffLT, e)
+                hsbCutoffUT_ValueChanged(hsbCutoffUT, e)
+                AllPositionHsb(2)
+        End Select
+        CType(sender, RadioButton).BackColor = Color.Yellow
+    End Sub
 #End Region
 
     'Command tab
 #Region "Command tab"
+
+    Private Sub txtStroke_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtStroke.KeyPress, txtLead.KeyPress
+        e.Handled = Not KeyOK(Asc(e.KeyChar))
+    End Sub
+
+    Private Sub txtStroke_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtStroke.Leave, txtLead.Leave
+        If sender Is txtStroke Then
+            ' DefaultScreen and OldDataDL take the stroke as "00.000"; ScaleFactor reads it.
+            txtStroke.Text = Format(Val(txtStroke.Text), "00.000")
+            ScaleFactor()
+            For bytIndex As Byte = 1 To 3
+                AllPositionHsb(bytIndex)
+            Next
+        End If
+        ChangeIndicator()
+        CType(sender, TextBox).BackColor = Color.Yellow
+    End Sub
 
     Private Sub txtLead_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtLead.LostFocus
         Dim bytAddress As Byte
@@ -768,6 +811,9 @@ Partial Public Class fclsFormMain
         gblnSaved = False
     End Sub
     Private Sub chkFltOutput71_CheckStateChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkFltOutput73.CheckStateChanged, chkFltOutput72.CheckStateChanged, chkFltOutput71.CheckStateChanged
+        gblnSaved = False
+    End Sub
+    Private Sub chkFltOutput81_CheckStateChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkFltOutput83.CheckStateChanged, chkFltOutput82.CheckStateChanged, chkFltOutput81.CheckStateChanged
         gblnSaved = False
     End Sub
 #End Region

@@ -110,7 +110,7 @@ Public Class DriveRTests
                         Assert.Equal("<<Scan complete.", f.lblMainStatus.Text)
                         f.txtIDNumber.Text = "05"
                         f.lstDriveID.SelectedIndex = 0
-                        Harness.DoubleClick(f.lstDriveID)
+                        Harness.Raise(f.lstDriveID, "DoubleClick", EventArgs.Empty)
                         Assert.Equal("02", f.txtIDNumber.Text)
                     End Sub)
     End Sub
@@ -153,15 +153,10 @@ Public Class DriveRTests
                         Dim f As fclsFormMain = h.Show()
                         f.TabControl1.SelectedTab = f.tpgUDLoad
                         f.btnReadIDNum.PerformClick()
-                        Dim objSettings As New Dictionary(Of ScrollBar, Label) From {
-                            {f.hsbAccel, f.lblAccel}, {f.hsbCurrentHome, f.lblCurrentHome}, {f.hsbCurrentPeak, f.lblCurrentPeak},
-                            {f.hsbCurrentSeat, f.lblCurrentSeat}, {f.hsbCutoffLT, f.lblCutoffLT}, {f.hsbCutoffUT, f.lblCutoffUT},
-                            {f.hsbDeadband, f.lblDeadband}, {f.hsbFaultDelay, f.lblFaultDelay}, {f.hsbFollowError, f.lblFollowError},
-                            {f.hsbGainDerv, f.lblGainDerv}, {f.hsbGainIntg, f.lblGainIntg}, {f.hsbGainProp, f.lblGainProp}}
-                        For Each kvpSetting In objSettings
-                            kvpSetting.Key.Value = kvpSetting.Key.Value \ 2 + 7
-                            Harness.DoubleClick(kvpSetting.Value)
-                            Assert.Equal(Color.White, kvpSetting.Value.BackColor)
+                        For Each objSetting In DriveSTests.SingleSettings(f)
+                            objSetting.Item1.Value = objSetting.Item3
+                            Harness.Raise(objSetting.Item2, "DoubleClick", EventArgs.Empty)
+                            Assert.Equal(Color.White, objSetting.Item2.BackColor)
                         Next
                         Assert.Equal({"Read ID number: Verify connection to a SINGLE UNIT ONLY."}, h.Boxes)
                     End Sub)

@@ -113,7 +113,7 @@ Public Class DriveSTests
                         Assert.Equal("<<Scan complete.", f.lblMainStatus.Text)
                         f.txtIDNumber.Text = "99"
                         f.lstDriveID.SelectedIndex = 0
-                        Harness.DoubleClick(f.lstDriveID)
+                        Harness.Raise(f.lstDriveID, "DoubleClick", EventArgs.Empty)
                         Assert.Equal("02", f.txtIDNumber.Text)
                     End Sub)
     End Sub
@@ -252,29 +252,51 @@ Public Class DriveSTests
                     End Sub)
     End Sub
 
+    ''' <summary>
+    ''' Every value a double-click sends alone, with a value to send.
+    ''' </summary>
+    Friend Shared Function SingleSettings(ByVal f As fclsFormMain) As Tuple(Of ScrollBar, Label, Integer)()
+        Return {Tuple.Create(Of ScrollBar, Label, Integer)(f.hsbAccel, f.lblAccel, 100),
+                Tuple.Create(Of ScrollBar, Label, Integer)(f.hsbCurrentPeak, f.lblCurrentPeak, 1500),
+                Tuple.Create(Of ScrollBar, Label, Integer)(f.hsbCurrentHome, f.lblCurrentHome, 300),
+                Tuple.Create(Of ScrollBar, Label, Integer)(f.hsbCurrentSeat, f.lblCurrentSeat, 400),
+                Tuple.Create(Of ScrollBar, Label, Integer)(f.hsbCutoffLT, f.lblCutoffLT, 100),
+                Tuple.Create(Of ScrollBar, Label, Integer)(f.hsbCutoffUT, f.lblCutoffUT, 4000),
+                Tuple.Create(Of ScrollBar, Label, Integer)(f.hsbDeadband, f.lblDeadband, 50),
+                Tuple.Create(Of ScrollBar, Label, Integer)(f.hsbFaultDelay, f.lblFaultDelay, 1000),
+                Tuple.Create(Of ScrollBar, Label, Integer)(f.hsbFollowError, f.lblFollowError, 2000),
+                Tuple.Create(Of ScrollBar, Label, Integer)(f.hsbGainDerv, f.lblGainDerv, 10),
+                Tuple.Create(Of ScrollBar, Label, Integer)(f.hsbGainIntg, f.lblGainIntg, 40),
+                Tuple.Create(Of ScrollBar, Label, Integer)(f.hsbGainProp, f.lblGainProp, 200),
+                Tuple.Create(Of ScrollBar, Label, Integer)(f.hsbOffset, f.lblOffset, -20),
+                Tuple.Create(Of ScrollBar, Label, Integer)(f.hsbOffsetHome, f.lblOffsetHome, -300),
+                Tuple.Create(Of ScrollBar, Label, Integer)(f.hsbGainScale, f.lblGainScale, 100),
+                Tuple.Create(Of ScrollBar, Label, Integer)(f.hsbSpdExt, f.lblSpdExt, 2000),
+                Tuple.Create(Of ScrollBar, Label, Integer)(f.hsbSpdHome, f.lblSpdHome, 300),
+                Tuple.Create(Of ScrollBar, Label, Integer)(f.hsbSpdMoveLOR, f.lblSpdMoveLOR, 500),
+                Tuple.Create(Of ScrollBar, Label, Integer)(f.hsbSpdRet, f.lblSpdRet, 1500),
+                Tuple.Create(Of ScrollBar, Label, Integer)(f.hsbPositionEmg, f.lblPositionEmg, 2000),
+                Tuple.Create(Of ScrollBar, Label, Integer)(f.hsbPwrOnDelay, f.lblPwrOnDelay, 50)}
+    End Function
+
     <Fact>
     Public Sub Double_clicking_a_changed_value_sends_that_setting_alone()
         Harness.Run(Sub(h)
                         h.StartDrive("S", "485")
                         Dim f As fclsFormMain = h.Show()
-                        Dim objSettings As New Dictionary(Of ScrollBar, Label) From {
-                            {f.hsbAccel, f.lblAccel}, {f.hsbCurrentHome, f.lblCurrentHome}, {f.hsbCurrentPeak, f.lblCurrentPeak},
-                            {f.hsbCurrentSeat, f.lblCurrentSeat}, {f.hsbCutoffLT, f.lblCutoffLT}, {f.hsbCutoffUT, f.lblCutoffUT},
-                            {f.hsbDeadband, f.lblDeadband}, {f.hsbFaultDelay, f.lblFaultDelay}, {f.hsbFollowError, f.lblFollowError},
-                            {f.hsbGainDerv, f.lblGainDerv}, {f.hsbGainIntg, f.lblGainIntg}, {f.hsbGainProp, f.lblGainProp}}
-                        For Each kvpSetting In objSettings
-                            kvpSetting.Key.Value = kvpSetting.Key.Value \ 2 + 7
-                            Assert.Equal(Color.Yellow, kvpSetting.Value.BackColor)
-                            Harness.DoubleClick(kvpSetting.Value)
-                            Assert.Equal(Color.White, kvpSetting.Value.BackColor)
+                        For Each objSetting In SingleSettings(f)
+                            objSetting.Item1.Value = objSetting.Item3
+                            Assert.Equal(Color.Yellow, objSetting.Item2.BackColor)
+                            Harness.Raise(objSetting.Item2, "DoubleClick", EventArgs.Empty)
+                            Assert.Equal(Color.White, objSetting.Item2.BackColor)
                         Next
-                        Dim objSent = objSettings.Keys.ToDictionary(Function(hsb) hsb, Function(hsb) hsb.Value)
                         f.mnuDefault.PerformClick()
                         f.TabControl1.SelectedTab = f.tpgUDLoad
                         f.btnRead.PerformClick()
-                        For Each kvpSent In objSent
-                            Assert.Equal(kvpSent.Value, kvpSent.Key.Value)
+                        For Each objSetting In SingleSettings(f)
+                            Assert.Equal(objSetting.Item3, objSetting.Item1.Value)
                         Next
+                        Assert.Single(h.Boxes)
                     End Sub)
     End Sub
 

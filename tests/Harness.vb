@@ -168,8 +168,11 @@ Public NotInheritable Class Harness
         mobjWatches.Add(New KeyValuePair(Of Func(Of Boolean), Action)(condition, action))
     End Sub
 
-    Public Shared Sub DoubleClick(ByVal ctlTarget As Control)
-        GetType(Control).GetMethod("OnDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(ctlTarget, {EventArgs.Empty})
+    ''' <summary>
+    ''' Raises one of a control's events the way Windows Forms does, through its On method.
+    ''' </summary>
+    Public Shared Sub Raise(ByVal ctlTarget As Control, ByVal strEvent As String, ByVal e As EventArgs)
+        GetType(Control).GetMethod("On" & strEvent, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(ctlTarget, {e})
     End Sub
 
     Private Sub mtmrBoxes_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles mtmrBoxes.Tick
