@@ -321,8 +321,12 @@ Partial Public Class fclsFormMain
             '-- 10V select
             If BitSet(bytAscii).Substring(1, 1) = "1" Then
                 optFollow10v.Checked = True
+                ' The click moves the reference position's floor to the source's rest value,
+                ' which the reference position line below may hold.
+                optFollow10v.PerformClick()
             Else
                 optFollow420.Checked = True
+                optFollow420.PerformClick()
             End If
 
             '-- Direction to center from E-stop

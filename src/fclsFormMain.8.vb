@@ -195,6 +195,100 @@ Partial Public Class fclsFormMain
 		DefaultScreen()
 	End Sub
 
+	Private Sub mnuOpen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuOpen.Click
+		If dlgOpenFile.ShowDialog() <> DialogResult.OK Then Exit Sub
+		' The scroll bars' ValueChanged fire while OldFile loads; what it loads is not a change.
+		gblnNeeded = False
+		OldFile()
+	End Sub
+
+	''' <summary>
+	''' Writes the setup in the form OldFile reads: lines 1 to 33 a ten-character label and the
+	''' value on OldFile's scale, then the version, stroke and lead, then the comments.
+	''' </summary>
+	Private Sub mnuSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSave.Click
+		Dim strData As String = ""
+		If dlgSaveFile.ShowDialog() <> DialogResult.OK Then Exit Sub
+		Try
+			' The fail option, the flag byte and the fault outputs as DataDownload packs them.
+			DataDownload(strData)
+			Dim strLines() As String = {"Model     " & gstrModel,
+				"SpdExt    " & Format(hsbSpdExt.Value * 99 / 2047, "00"),
+				"GainScale " & Format(hsbGainScale.Value * 99 / 255, "00"),
+				"CurPeak   " & Format(hsbCurrentPeak.Value * 99 / 2047, "00"),
+				"GainProp  " & hsbGainProp.Value,
+				"GainIntg  " & hsbGainIntg.Value,
+				"GainDerv  " & hsbGainDerv.Value,
+				"SpdHome   " & Format(hsbSpdHome.Value * 99 / 2047, "00"),
+				"CurHome   " & Format(hsbCurrentHome.Value * 99 / 2047, "00"),
+				"FailOpt   " & Format(Asc(strData.Substring(33, 1)), "00"),
+				"Offset    " & Format(hsbOffset.Value / 5.1, "000;-00"),
+				"Deadband  " & Format(hsbDeadband.Value * 99 / 255, "00"),
+				"SpdLOR    " & Format(hsbSpdMoveLOR.Value * 99 / 2047, "00"),
+				"SpdRet    " & Format(hsbSpdRet.Value * 99 / 2047, "00"),
+				"Accel     " & Format(hsbAccel.Value / 5, "0000"),
+				"Flags     " & Hex(Asc(strData.Substring(41, 1))).PadLeft(2, "0"c),
+				"CurSeat   " & Format(hsbCurrentSeat.Value * 99 / 2047, "00"),
+				"CutoffLT  " & Hex(hsbCutoffLT.Value).PadLeft(4, "0"c),
+				"CutoffUT  " & Hex(hsbCutoffUT.Value).PadLeft(4, "0"c),
+				"RefPos    " & Format(hsbPositionSer.Value, "0000"),
+				"PosRet    " & Hex(hsbPositionRet.Value).PadLeft(4, "0"c),
+				"PosExt    " & Hex(hsbPositionExt.Value).PadLeft(4, "0"c),
+				"Unused    00",
+				"Unused    00",
+				"Motor     " & (If(nudMPoles.Value = 8, 0, 1) + If(chkResZero.Checked, 8, 0)),
+				"OffsetHom " & Hex(hsbOffsetHome.Value And &HFFFF).PadLeft(4, "0"c),
+				"PosEmg    " & Hex(hsbPositionEmg.Value).PadLeft(4, "0"c),
+				"PwrOnDly  " & Hex(hsbPwrOnDelay.Value).PadLeft(2, "0"c),
+				"Unused    00",
+				"FaultOut1 " & Hex(Asc(strData.Substring(54, 1)) * 256 + Asc(strData.Substring(55, 1))).PadLeft(4, "0"c),
+				"FaultOut2 " & Hex(Asc(strData.Substring(56, 1)) * 256 + Asc(strData.Substring(57, 1))).PadLeft(4, "0"c),
+				"FollowErr " & Hex(hsbFollowError.Value).PadLeft(4, "0"c),
+				"FaultDly  " & Hex(CInt(hsbFaultDelay.Value * 10.92 / 4.094)).PadLeft(4, "0"c),
+				"Version   " & lblVersion.Text,
+				"Stroke    " & txtStroke.Text,
+				"Lead       " & txtLead.Text}
+			FileOpen(1, dlgSaveFile.FileName, OpenMode.Output)
+			For Each strLine As String In strLines
+				WriteLine(1, strLine)
+			Next
+			If txtComments.Text <> "" Then
+				For Each strLine As String In Split(txtComments.Text.TrimEnd(ChrW(13), ChrW(10)), vbCrLf)
+					WriteLine(1, strLine)
+				Next
+			End If
+			FileClose(1)
+			gblnSaved = True
+		Catch excError As Exception
+			FileErrTrap()
+		End Try
+	End Sub
+
+	Private Sub mnuPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuPrint.Click
+		Try
+			docPrinter.Print()
+		Catch excError As Exception
+			MainErrTrap()
+		End Try
+	End Sub
+
+	Private Sub mnuExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuExit.Click
+		' FormClosing asks whether to save or to exit.
+		Close()
+	End Sub
+
+	Private Sub mnuDuplex_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuDuplex.Click, mnuAutoDetect.Click, mnuIDPrompt.Click
+		With CType(sender, ToolStripMenuItem)
+			.Checked = Not .Checked
+		End With
+		' Duplex is a drive setting that DataDownload and OldDataDL send.
+		If sender Is mnuDuplex Then ChangeIndicator()
+	End Sub
+
+	Private Sub mnuAbout_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuAbout.Click
+		MessageBox.Show(My.Application.Info.Title & vbCrLf & "Version " & My.Application.Info.Version.ToString(), "About", MessageBoxButtons.OK, MessageBoxIcon.Information)
+	End Sub
+
 	Dim intCRCCount As Integer
 	Dim intOtherCount As Integer
 	''' <summary>

@@ -101,7 +101,7 @@ Public Class DriveRTests
         Harness.Run(Sub(h)
                         h.StartDrive("R", "232", "02")
                         Dim f As fclsFormMain = h.Show()
-                        f.mnuAutoDetect.Checked = False
+                        f.mnuAutoDetect.PerformClick()
                         f.optVersionR.Checked = True
                         f.TabControl1.SelectedTab = f.tpgUDLoad
                         h.When(Function() f.lstDriveID.Items.Count > 0, Sub() f.btnScanStop.PerformClick())

@@ -104,7 +104,7 @@ Public Class DriveSTests
         Harness.Run(Sub(h)
                         h.StartDrive("S", "485", "02")
                         Dim f As fclsFormMain = h.Show()
-                        f.mnuAutoDetect.Checked = False
+                        f.mnuAutoDetect.PerformClick()
                         f.TabControl1.SelectedTab = f.tpgUDLoad
                         h.When(Function() f.lstDriveID.Items.Count > 0, Sub() f.btnScanStop.PerformClick())
                         f.btnScanStart.PerformClick()
@@ -315,7 +315,7 @@ Public Class DriveSTests
         Harness.Run(Sub(h)
                         h.StartPeer("485", Function(strFrame) If(strFrame.Length = 8, Chr(&H99) & Chr(3) & Chr(4) & Chr(0) & Chr(5) & "3S" & Chr(0) & Chr(0), Nothing))
                         Dim f As fclsFormMain = h.Show()
-                        f.mnuAutoDetect.Checked = False
+                        f.mnuAutoDetect.PerformClick()
                         f.TabControl1.SelectedTab = f.tpgUDLoad
                         f.btnReadIDNum.PerformClick()
                         Assert.Equal("Communication Status: CRC checksum failure.", h.Boxes.Last())
@@ -329,13 +329,13 @@ Public Class DriveSTests
         Harness.Run(Sub(h)
                         h.StartPeer("485", Function(strFrame) Nothing)
                         Dim f As fclsFormMain = h.Show()
-                        f.mnuAutoDetect.Checked = False
+                        f.mnuAutoDetect.PerformClick()
                         f.TabControl1.SelectedTab = f.tpgUDLoad
                         f.btnRead.PerformClick()
                         Assert.Equal("Communication Status: Unit has stopped reponding.", h.Boxes.Last())
                         Assert.False(f.srlPort.IsOpen)
                         Assert.True(f.btnRead.Enabled)
-                        f.mnuAutoDetect.Checked = True
+                        f.mnuAutoDetect.PerformClick()
                         f.btnRead.PerformClick()
                         Assert.StartsWith("Auto-Detect - failed: Unit is not responding.", h.Boxes.Last())
                     End Sub)

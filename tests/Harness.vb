@@ -169,6 +169,24 @@ Public NotInheritable Class Harness
     End Sub
 
     ''' <summary>
+    ''' Answers the next showing of a file dialog as a person would: types the path into its file
+    ''' name box and presses its Open or Save button.
+    ''' </summary>
+    Public Sub PickFile(ByVal dlgFile As FileDialog, ByVal strPath As String)
+        Dim fldForm As FieldInfo = GetType(CommonDialog).GetField("form", BindingFlags.NonPublic Or BindingFlags.Instance)
+        [When](Function() CType(fldForm.GetValue(dlgFile), Form).Visible,
+               Sub()
+                   Dim cboName As ComboBox = CType(GetType(FileDialog).GetField("fileNameComboBox", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(dlgFile), ComboBox)
+                   Dim btnOpenSave As Button = CType(GetType(FileDialog).GetField("openSaveButton", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(dlgFile), Button)
+                   ' Into the file's folder first, as a person picks it in the folder view.
+                   Dim objView As Object = GetType(FileDialog).GetField("mwfFileView", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(dlgFile)
+                   objView.GetType().GetMethod("ChangeDirectory", {GetType(Object), GetType(String)}).Invoke(objView, {Nothing, Path.GetDirectoryName(strPath)})
+                   cboName.Text = Path.GetFileName(strPath)
+                   btnOpenSave.PerformClick()
+               End Sub)
+    End Sub
+
+    ''' <summary>
     ''' Raises one of a control's events the way Windows Forms does, through its On method.
     ''' </summary>
     Public Shared Sub Raise(ByVal ctlTarget As Control, ByVal strEvent As String, ByVal e As EventArgs)
@@ -194,7 +212,8 @@ Public NotInheritable Class Harness
         For Each kvpWatch In mobjWatches.ToList()
             If kvpWatch.Key.Invoke() Then
                 mobjWatches.Remove(kvpWatch)
-                kvpWatch.Value.Invoke()
+                ' Posted, so that a message box the action opens is met by a later tick.
+                Form.BeginInvoke(kvpWatch.Value)
             End If
         Next
     End Sub
