@@ -50,7 +50,7 @@ Public Class MenuTests
     <Fact>
     Public Sub Print_makes_the_two_page_report()
         Harness.Run(Sub(h)
-                        Dim strOut As String = Path.Combine(Environment.GetEnvironmentVariable("HOME"), "PDF")
+                        Dim strOut As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
                         Dim datAsked As Date = Date.Now
                         Dim f As fclsFormMain = h.Show()
                         f.txtComments.Text = "Printed by the test"
