@@ -39,6 +39,7 @@ Partial Public Class fclsFormMain
         Try
             'for rs232, 8 more characters are returned including the original
             'command and command count.  All stepper commands and all other rs232 queries are answered from the port with 8 additional characters in the buffer when compared to 422.  This includes all possible queries and commands.
+            gbytEcho = 0
             If mnuRS232.Checked = True Then
                 ' 29 reply bytes plus 8 echoed ones gives 37. gbytEcho is the count skipped before
                 ' the reply is cut out below.
@@ -118,9 +119,8 @@ Partial Public Class fclsFormMain
                     Exit While
                 End If
                 If (gblnOkCRC = True And strBuff <> "") Then
-                    ' Drops the echo in front of the reply. gbytEcho is set only for RS232 here,
-                    ' so for 422 the offset is whatever value it already holds. The buffer must
-                    ' hold at least gbytEcho + 29 characters.
+                    ' Drops the echo in front of the reply, none on 422. The buffer must hold at
+                    ' least gbytEcho + 29 characters.
                     strBuff = strBuff.Substring(gbytEcho, 29)
                     For bytLoop = 0 To 28
                         strtoHex = Hex(Asc(strBuff.Substring(bytLoop, 1)))

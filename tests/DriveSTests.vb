@@ -231,6 +231,25 @@ Public Class DriveSTests
     End Sub
 
     <Fact>
+    Public Sub Monitor_on_RS485_skips_no_echo_after_a_job_tried_on_RS232()
+        Harness.Run(Sub(h)
+                        h.StartDrive("S", "485")
+                        h.SetIniLine("232")
+                        Dim f As fclsFormMain = h.Show()
+                        f.mnuAutoDetect.PerformClick()
+                        f.TabControl1.SelectedTab = f.tpgUDLoad
+                        f.btnRead.PerformClick()
+                        Assert.Equal("Communication Status: Unit has stopped reponding.", h.Boxes.Last())
+                        f.mnuRS485.PerformClick()
+                        f.TabControl1.SelectedTab = f.tpgMonDrive
+                        h.When(Function() f.lblFCode.Text = "04", Sub() f.btnMonStop.PerformClick())
+                        f.btnMonStart.PerformClick()
+                        Assert.Equal(2, h.Boxes.Count)
+                        Assert.Equal("99", f.lblIDNum.Text)
+                    End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Monitor_stops_when_another_tab_is_chosen()
         Harness.Run(Sub(h)
                         h.StartDrive("S", "485")

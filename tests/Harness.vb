@@ -86,7 +86,8 @@ Public NotInheritable Class Harness
     ''' </summary>
     Public Sub SetIniLine(ByVal strLine As String)
         Dim strIni As String = Path.Combine(Folder, "CUSTOMER.INI")
-        File.WriteAllText(strIni, File.ReadAllText(strIni).Replace("LINETYPE=0", "LINETYPE=" & If(strLine = "232", "0", "1")))
+        Dim strType As String = "LINETYPE=" & If(strLine = "232", "0", "1")
+        File.WriteAllText(strIni, File.ReadAllText(strIni).Replace("LINETYPE=0", strType).Replace("LINETYPE=1", strType))
     End Sub
 
     ''' <summary>
