@@ -193,6 +193,21 @@ Partial Public Class fclsFormMain
 
 	Private Sub mnuDefault_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuDefault.Click
 		DefaultScreen()
+		StrokeLeadLabels()
+	End Sub
+
+	''' <summary>
+	''' DefaultScreen and OldFile set the stroke and lead as text, and a slider whose value does
+	''' not change keeps the label computed for the stroke and lead shown before.
+	''' </summary>
+	Private Sub StrokeLeadLabels()
+		ScaleFactor()
+		For bytIndex As Byte = 1 To 3
+			AllPositionHsb(bytIndex)
+		Next
+		For bytIndex As Byte = 1 To 4
+			AllSpeedHsb(bytIndex)
+		Next
 	End Sub
 
 	Private Sub mnuOpen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuOpen.Click
@@ -200,6 +215,12 @@ Partial Public Class fclsFormMain
 		' The scroll bars' ValueChanged fire while OldFile loads; what it loads is not a change.
 		gblnNeeded = False
 		OldFile()
+		' AllSpeedHsb marks the speeds yellow; they keep the colour OldFile left.
+		Dim clrSpeed As Color = lblSpdExt.BackColor
+		StrokeLeadLabels()
+		For Each lblSpeed As Label In {lblSpdExt, lblSpdHome, lblSpdMoveLOR, lblSpdRet}
+			lblSpeed.BackColor = clrSpeed
+		Next
 	End Sub
 
 	''' <summary>

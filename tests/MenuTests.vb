@@ -22,6 +22,7 @@ Public Class MenuTests
                         f.chkFltOutput82.Checked = True
                         f.nudMPoles.Value = 8
                         f.txtStroke.Text = "04.500"
+                        f.txtLead.Text = "0.250"
                         f.txtComments.Text = "First line" & vbCrLf & "Second, with a comma"
                         h.PickFile(f.dlgSaveFile, strFile)
                         f.mnuSave.PerformClick()
@@ -43,7 +44,68 @@ Public Class MenuTests
                         Assert.True(f.chkFltOutput82.Checked)
                         Assert.Equal(8D, f.nudMPoles.Value)
                         Assert.Equal("04.500", f.txtStroke.Text)
+                        ' On the stroke and lead of the file, though these sliders come back unchanged.
+                        Assert.Equal("-00.022", f.lblOffsetHome.Text)
+                        Assert.Equal("01.39", f.lblSpdMoveLOR.Text)
+                        Assert.Equal(Color.White, f.lblSpdMoveLOR.BackColor)
                         Assert.Equal("First line" & vbCrLf & "Second, with a comma" & vbCrLf, f.txtComments.Text)
+                    End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Restore_defaults_gives_back_the_default_settings_and_the_speeds_for_the_default_lead()
+        Harness.Run(Sub(h)
+                        Dim f As fclsFormMain = h.Show()
+                        f.txtLead.Focus()
+                        Application.DoEvents()
+                        f.txtLead.Text = "0.25"
+                        f.txtStroke.Focus()
+                        Application.DoEvents()
+                        Assert.Equal("06.25", f.lblSpdExt.Text)
+                        f.hsbGainProp.Value = 123
+                        f.optHomeExt.PerformClick()
+                        f.mnuDefault.PerformClick()
+                        Assert.Equal("0.200", f.txtLead.Text)
+                        Assert.Equal("080", f.lblGainProp.Text)
+                        Assert.True(f.optHomeRet.Checked)
+                        Assert.Equal({"05.00", "05.00", "00.60", "01.11"}, {f.lblSpdExt.Text, f.lblSpdRet.Text, f.lblSpdHome.Text, f.lblSpdMoveLOR.Text})
+                    End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Port_and_line_settings_are_written_to_CUSTOMER_INI_and_read_by_a_new_window()
+        Harness.Run(Sub(h)
+                        Dim f As fclsFormMain = h.Show()
+                        f.mnuCom2.PerformClick()
+                        f.mnuRS485.PerformClick()
+                        Assert.False(f.mnuCom1.Checked)
+                        Assert.True(f.mnuCom2.Checked)
+                        Assert.False(f.mnuRS232.Checked)
+                        Assert.True(f.mnuRS485.Checked)
+                        Dim strIni As String = File.ReadAllText("CUSTOMER.INI")
+                        Assert.Contains("""COMPORT=COM2""", strIni)
+                        Assert.Contains("""LINETYPE=1""", strIni)
+                        f.Dispose()
+                        f = h.Show()
+                        Assert.Empty(h.Boxes)
+                        Assert.True(f.mnuCom2.Checked)
+                        Assert.True(f.mnuRS485.Checked)
+                        Assert.Equal("COM2", f.srlPort.PortName)
+                    End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Clear_comments_keeps_the_text_on_No_and_empties_it_on_Yes()
+        Harness.Run(Sub(h)
+                        Dim f As fclsFormMain = h.Show()
+                        f.TabControl1.SelectedTab = f.tpgUDLoad
+                        f.txtComments.Text = "Keep me"
+                        h.Answers.Enqueue(DialogResult.No)
+                        f.btnClear.PerformClick()
+                        Assert.Equal("Keep me", f.txtComments.Text)
+                        f.btnClear.PerformClick()
+                        Assert.Equal("", f.txtComments.Text)
+                        Assert.Equal({"Clear comments: Are you sure?", "Clear comments: Are you sure?"}, h.Boxes)
                     End Sub)
     End Sub
 
