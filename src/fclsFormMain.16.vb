@@ -712,10 +712,7 @@ Partial Public Class fclsFormMain
         If sender Is txtStroke Then
             ' DefaultScreen and OldDataDL take the stroke as "00.000"; ScaleFactor reads it.
             txtStroke.Text = Format(Val(txtStroke.Text), "00.000")
-            ScaleFactor()
-            For bytIndex As Byte = 1 To 3
-                AllPositionHsb(bytIndex)
-            Next
+            StrokePositions()
         End If
         ChangeIndicator()
         CType(sender, TextBox).BackColor = Color.Yellow

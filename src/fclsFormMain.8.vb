@@ -201,12 +201,19 @@ Partial Public Class fclsFormMain
 	''' not change keeps the label computed for the stroke and lead shown before.
 	''' </summary>
 	Private Sub StrokeLeadLabels()
+		StrokePositions()
+		For bytIndex As Byte = 1 To 4
+			AllSpeedHsb(bytIndex)
+		Next
+	End Sub
+
+	''' <summary>
+	''' Scales the three position labels to the stroke shown.
+	''' </summary>
+	Private Sub StrokePositions()
 		ScaleFactor()
 		For bytIndex As Byte = 1 To 3
 			AllPositionHsb(bytIndex)
-		Next
-		For bytIndex As Byte = 1 To 4
-			AllSpeedHsb(bytIndex)
 		Next
 	End Sub
 
