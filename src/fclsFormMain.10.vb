@@ -904,12 +904,12 @@ Partial Public Class fclsFormMain
                 dblTimer = DateAndTime.Timer + 0.2
                 ' Fixed 0.2 s busy wait with no message pumping, so the form does not repaint
                 ' during it.
-                Do Until DateAndTime.Timer > dblTimer
+                Do Until DateAndTime.Timer > dblTimer Or DateAndTime.Timer < dblTimer - 1
                 Loop
 
 
                 dblWaitTimer = DateAndTime.Timer + 0.5
-                Do Until DateAndTime.Timer > dblWaitTimer
+                Do Until DateAndTime.Timer > dblWaitTimer Or DateAndTime.Timer < dblWaitTimer - 1
                     ' DoEvents lets queued events run, which is the only way gblnWaiting can
                     ' change inside this loop.
                     Application.DoEvents()

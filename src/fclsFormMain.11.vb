@@ -78,7 +78,7 @@ Partial Public Class fclsFormMain
                     ' Busy-waits up to half a second. Only a change to gblnWaiting made outside
                     ' this method ends it early.
                     If Not gblnWaiting Then Exit Do
-                Loop Until DateAndTime.Timer >= dlyRxTime
+                Loop Until DateAndTime.Timer >= dlyRxTime Or DateAndTime.Timer < dlyRxTime - 1
 
                 If Not gblnFromScan Then
                     If gblnWaiting = True Or gblnOkCRC = False Then Call WaitOKCRC()

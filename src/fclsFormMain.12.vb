@@ -667,6 +667,7 @@ IDDisplay:
                 MessageBox.Show("Position data register blank.", _
                     "Extend/retract position", MessageBoxButtons.OK, MessageBoxIcon.Information)
             End If
+            If srlPort.IsOpen Then srlPort.Close()
 
             With lblPositionExt
                 .BackColor = Color.White

@@ -79,9 +79,10 @@ Partial Public Class fclsFormMain
                     strRxd = ""
 
                     ' DateAndTime.Timer counts seconds since midnight, with fractions. This spins
-                    ' the UI thread for 0.2 s between the send and the read.
+                    ' the UI thread for 0.2 s between the send and the read. At midnight Timer
+                    ' starts again from 0, which also ends the wait.
                     dblDelay = DateAndTime.Timer + 0.2
-                    Do Until DateAndTime.Timer > dblDelay
+                    Do Until DateAndTime.Timer > dblDelay Or DateAndTime.Timer < dblDelay - 1
                         '-------------------------------- time-out delay -------------
                     Loop
 
@@ -125,7 +126,7 @@ Partial Public Class fclsFormMain
                     Loop
 
                     dblDelay = DateAndTime.Timer + 0.2
-                    Do Until DateAndTime.Timer > dblDelay
+                    Do Until DateAndTime.Timer > dblDelay Or DateAndTime.Timer < dblDelay - 1
                         '-------------------------------- time-out delay -------------
                     Loop
 
@@ -245,7 +246,7 @@ Partial Public Class fclsFormMain
                     strRxd = ""
 
                     dblDelay = DateAndTime.Timer + 0.2
-                    Do Until DateAndTime.Timer > dblDelay
+                    Do Until DateAndTime.Timer > dblDelay Or DateAndTime.Timer < dblDelay - 1
                         '-------------------------------- time-out delay -------------
                     Loop
 
@@ -280,7 +281,7 @@ Partial Public Class fclsFormMain
                     Loop
 
                     dblDelay = DateAndTime.Timer + 0.2
-                    Do Until DateAndTime.Timer > dblDelay
+                    Do Until DateAndTime.Timer > dblDelay Or DateAndTime.Timer < dblDelay - 1
                         '-------------------------------- time-out delay -------------
                     Loop
 
@@ -418,6 +419,7 @@ Partial Public Class fclsFormMain
             Else
                 MessageBox.Show("Position data register blank.", "Extend/retract position", MessageBoxButtons.OK, MessageBoxIcon.Information)
             End If
+            If srlPort.IsOpen Then srlPort.Close()
 
             With lblPositionRet
                 .BackColor = Color.White
@@ -651,7 +653,7 @@ Partial Public Class fclsFormMain
                         Loop
 
                         dblDelay = DateAndTime.Timer + 0.05
-                        Do Until DateAndTime.Timer > dblDelay
+                        Do Until DateAndTime.Timer > dblDelay Or DateAndTime.Timer < dblDelay - 1
                             '-------------------------------- time-out delay -------------
                         Loop
 
@@ -723,9 +725,8 @@ Partial Public Class fclsFormMain
                         End If
 
                         gblnReceived = False
-                        ' Under Option Compare Text this comparison ignores letter case, so a
-                        ' reply that differs only in case still passes.
-                        If strCmmd <> gstrPar(intCount) Then
+                        ' Compared byte for byte, whatever Option Compare Text says.
+                        If String.CompareOrdinal(strCmmd, gstrPar(intCount)) <> 0 Then
                             MessageBox.Show("Verify error.", "Communication error", MessageBoxButtons.OK, MessageBoxIcon.Information)
                             If srlPort.IsOpen Then srlPort.Close()
                             pgbCommStatus.Value = 0
@@ -857,7 +858,7 @@ Partial Public Class fclsFormMain
                     Loop
 
                     dblDelay = DateAndTime.Timer + 0.2
-                    Do Until DateAndTime.Timer > dblDelay
+                    Do Until DateAndTime.Timer > dblDelay Or DateAndTime.Timer < dblDelay - 1
                         '-------------------------------- time-out delay -------------
                     Loop
 

@@ -558,11 +558,10 @@ Partial Public Class fclsFormMain
                 intValue = hsbAccel.Value
                 sngScale = intValue / 6
                 If intValue <> 0 Then
-                    ' Assigning the Single quotient to an Integer rounds to nearest, with halves
-                    ' to even, rather than cutting off the fraction. The next steps take what is
-                    ' left over from that rounded value. Example: slider 100 gives sngScale
-                    ' 16.667, and 51.2 / 16.667 = 3.072, so intLimit is 3.
-                    intLimit = 51.2 / sngScale
+                    ' Int keeps the whole part of the quotient; the next steps take what is left
+                    ' over. Example: slider 100 gives sngScale 16.667, and 51.2 / 16.667 = 3.072,
+                    ' so intLimit is 3.
+                    intLimit = Int(51.2 / sngScale)
                     strData = Hex(intLimit)
                     strData = strData.PadLeft(4, "0"c)
                     ' The four hex digits are split so that the high byte goes first. intLimit 3

@@ -96,7 +96,7 @@ Partial Public Class fclsFormMain
                 ' test is equality, so a reply longer than intTemp waits out the full window. The
                 ' UI handles no messages during the wait.
                 Do
-                Loop Until srlPort.BytesToRead = intTemp Or DateAndTime.Timer > dblEndTime
+                Loop Until srlPort.BytesToRead = intTemp Or DateAndTime.Timer > dblEndTime Or DateAndTime.Timer < dblEndTime - 1
                 strBuff = srlPort.ReadExisting
                 ' A short or empty reply ends monitoring through the stop path below instead of
                 ' being decoded.
@@ -204,14 +204,14 @@ Partial Public Class fclsFormMain
                         End If
                         blnPos = False
                         'subtract zero value
-                        If optFollow10v.Checked = True AndAlso (Not gstrModel = "8v" Or Not gstrModel = "15v") Then
+                        If optFollow10v.Checked = True AndAlso (Not gstrModel = "8v" And Not gstrModel = "15v") Then
                             ' Shifts the 0..2000 range so that 1000 reads zero. The magnitude is
-                            ' shown and blnPos picks the sign prefix. For example, raw 4095 gives
-                            ' 2000, then 1000, shown as "10.00".
+                            ' shown and blnPos marks a negative reading for the "-" prefix. For
+                            ' example, raw 4095 gives 2000, then 1000, shown as "10.00".
                             dblLoop = dblLoop - 1000
-                            blnPos = True
+                            blnPos = False
                             If dblLoop < 0 Then
-                                blnPos = False
+                                blnPos = True
                             End If
                             dblLoop = System.Math.Abs(dblLoop)
                         End If

@@ -200,6 +200,7 @@ Partial Public Class fclsFormMain
 
     Private Sub lstDriveID_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lstDriveID.DoubleClick
         ' Double-clicking a found ID makes it the current ID and shows it in the status bar.
+        If lstDriveID.SelectedItem Is Nothing Then Exit Sub
         txtIDNumber.Text = lstDriveID.SelectedItem.ToString
         StatusBar1.Panels(2).Text = "  Current Unit ID# " & txtIDNumber.Text & "   "
     End Sub
@@ -652,6 +653,7 @@ Partial Public Class fclsFormMain
                     .HasMorePages = False
                     intPage = 1
             End Select
+            Font.Dispose()
         End With
     End Sub
 #End Region

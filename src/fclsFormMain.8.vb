@@ -50,8 +50,9 @@ Partial Public Class fclsFormMain
             Loop
             '---------------------------
 
+			' Timer starts again from 0 at midnight, which also ends this wait.
 			sngStartTime = VB.DateAndTime.Timer + 0.05
-			Do Until (VB.DateAndTime.Timer > sngStartTime)
+			Do Until (VB.DateAndTime.Timer > sngStartTime Or VB.DateAndTime.Timer < sngStartTime - 1)
 			Loop
 
 			' The write has already been sent, so the stored string for parameters 21 to 31 is now
@@ -80,7 +81,7 @@ Partial Public Class fclsFormMain
 			End Select
 
 			sngStartTime = VB.DateAndTime.Timer + 0.05
-			Do Until (VB.DateAndTime.Timer > sngStartTime)
+			Do Until (VB.DateAndTime.Timer > sngStartTime Or VB.DateAndTime.Timer < sngStartTime - 1)
 			Loop
 			'---------------------------
 			With srlPort
@@ -107,7 +108,7 @@ Partial Public Class fclsFormMain
 			End If
 
 			'Verify Parameters
-            If strRxd <> gstrPar(intIndex) Then
+            If String.CompareOrdinal(strRxd, gstrPar(intIndex)) <> 0 Then
                 MessageBox.Show("Verify error.", "Communication error", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 If srlPort.IsOpen Then srlPort.Close()
                 lblMainStatus.Text = " Verify error, Parameter >(" & intIndex.ToString & ")"
@@ -184,6 +185,7 @@ Partial Public Class fclsFormMain
 		End Select
 
 		' SerialPort does not accept a new PortName while the port is open.
+		If srlPort.IsOpen Then srlPort.Close()
 		srlPort.PortName = "COM" & strPortNumber
         gstrPort = "COMPORT=COM" & strPortNumber
 		StatusBar1.Panels(1).Text = "  Port setting: COM" & strPortNumber & "  "
@@ -377,7 +379,7 @@ Partial Public Class fclsFormMain
         Loop
         '----------------------------------------
         sngStartTime = VB.DateAndTime.Timer + 1
-        Do Until VB.DateAndTime.Timer > sngStartTime Or gblnReceived
+        Do Until VB.DateAndTime.Timer > sngStartTime Or VB.DateAndTime.Timer < sngStartTime - 2 Or gblnReceived
         Loop
 
         If Not gblnReceived And Not gblnFromScan Then
@@ -442,7 +444,7 @@ Partial Public Class fclsFormMain
                     Do Until srlPort.BytesToWrite = 0
                     Loop
                     sngTimetoWait = VB.DateAndTime.Timer + 0.2
-                    Do Until sngTimetoWait <= VB.DateAndTime.Timer
+                    Do Until sngTimetoWait <= VB.DateAndTime.Timer Or VB.DateAndTime.Timer < sngTimetoWait - 1
                     Loop
                     gstrRxd = srlPort.ReadExisting()
                     ' Any reply longer than 4 characters ends the tries, but only lengths 5, 7, 9

@@ -483,9 +483,9 @@ Partial Public Class fclsFormMain
         Dim ssngValue As Single
         ssngValue = intData / 6
         If intData <> 0 Then
-            ' Example with accel 60: 60 / 6 = 10, and 51.2 / 10 = 5.12. The whole part rounds to 5
-            ' on assignment and is sent as 00 05.
-            intDataMsg1 = 51.2 / ssngValue    'Load int. data 1 for binary conversion
+            ' Example with accel 60: 60 / 6 = 10, and 51.2 / 10 = 5.12. The whole part, 5, is sent
+            ' as 00 05.
+            intDataMsg1 = Int(51.2 / ssngValue)    'Load int. data 1 for binary conversion
             strData = Hex(intDataMsg1)           'convert to hexadecimal==> 00h--> FFh
             strData = strData.PadLeft(4, "0"c)
             strD1 = strData.Substring(0, 2)
@@ -522,7 +522,7 @@ Partial Public Class fclsFormMain
         '
         '----------STROKE SIZE------------------------------------------------------------------------
         sngValue2 = Val(txtStroke.Text)                      'Load variable with current stroke value
-        sngValue1 = txtLead.Text                   'Load variable with current lead value ie. 0.200
+        sngValue1 = Val(txtLead.Text)                   'Load variable with current lead value ie. 0.200
         ' This is the same count as RC: 4.000 / 0.200 = 20 revolutions, and 10000 / 20 = 500. It
         ' is sent twice, first as a binary pair (Chr(1) & Chr(244)) and then as the decimal pairs
         ' "05" and "00" (Chr(5) & Chr(0)).

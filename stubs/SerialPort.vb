@@ -42,7 +42,21 @@ Namespace Global.System.IO.Ports
             container.Add(Me)
         End Sub
 
-        Public Property PortName As String = "COM1"
+        Private mstrPortName As String = "COM1"
+
+        ''' <summary>
+        ''' As on the framework's port, the name cannot change while the port is open.
+        ''' </summary>
+        Public Property PortName As String
+            Get
+                Return mstrPortName
+            End Get
+            Set(ByVal value As String)
+                If mblnOpen Then Throw New InvalidOperationException("The port is already open.")
+                mstrPortName = value
+            End Set
+        End Property
+
         Public Property BaudRate As Integer = 9600
         Public Property DtrEnable As Boolean
         Public Property RtsEnable As Boolean

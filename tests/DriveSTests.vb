@@ -31,8 +31,13 @@ Public Class DriveSTests
                         f.hsbOffsetHome.Value = -20
                         f.chkFltOutput82.Checked = True
                         f.optFailRet.Checked = True
+                        f.hsbAccel.Value = 10
                         f.btnSend.PerformClick()
                         Assert.Equal(" Download complete.", f.lblMainStatus.Text)
+                        ' 51.2 / (10 / 6) = 30.72: limit 30, and 720 * 65 = B6D0 for the fraction.
+                        Dim strAccel As String = ""
+                        f.OmniRead(5, 2, strAccel)
+                        Assert.Equal(Chr(0) & Chr(30) & Chr(&HB6) & Chr(&HD0), strAccel)
                         f.mnuDefault.PerformClick()
                         f.btnRead.PerformClick()
                         Assert.Equal(" Upload complete.", f.lblMainStatus.Text)
@@ -104,6 +109,9 @@ Public Class DriveSTests
         Harness.Run(Sub(h)
                         h.StartDrive("S", "485", "02")
                         Dim f As fclsFormMain = h.Show()
+                        Dim strID As String = f.txtIDNumber.Text
+                        Harness.Raise(f.lstDriveID, "DoubleClick", EventArgs.Empty)
+                        Assert.Equal(strID, f.txtIDNumber.Text)
                         f.mnuAutoDetect.PerformClick()
                         f.TabControl1.SelectedTab = f.tpgUDLoad
                         h.When(Function() f.lstDriveID.Items.Count > 0, Sub() f.btnScanStop.PerformClick())
@@ -213,11 +221,14 @@ Public Class DriveSTests
         Harness.Run(Sub(h)
                         h.StartDrive("S", "485")
                         Dim f As fclsFormMain = h.Show()
+                        f.optFollow10v.Checked = True
                         f.TabControl1.SelectedTab = f.tpgMonDrive
                         ' The unit moves an eighth of the way to its reference (819) on each poll.
                         h.When(Function() f.lblAbsPos.Text = "819", Sub() f.btnMonStop.PerformClick())
                         f.btnMonStart.PerformClick()
                         Assert.Empty(h.Boxes)
+                        ' Command 819 of 4095 on the -10 V to +10 V scale lies below mid-scale.
+                        Assert.Equal("-06.01", f.lblCommandPos.Text)
                         Assert.Equal("0.99", f.lblLVDTPos.Text)
                         Assert.Equal("04", f.lblFCode.Text)
                         Assert.Equal(Color.Red, f.lblLiteStop.BackColor)
@@ -316,6 +327,12 @@ Public Class DriveSTests
                             Assert.Equal(objSetting.Item3, objSetting.Item1.Value)
                         Next
                         Assert.Single(h.Boxes)
+                        ' 51.2 / (80 / 6) = 3.84: limit 3, and 840 * 65 = D548 for the fraction.
+                        f.hsbAccel.Value = 80
+                        Harness.Raise(f.lblAccel, "DoubleClick", EventArgs.Empty)
+                        Dim strAccel As String = ""
+                        f.OmniRead(5, 2, strAccel)
+                        Assert.Equal(Chr(0) & Chr(3) & Chr(&HD5) & Chr(&H48), strAccel)
                     End Sub)
     End Sub
 

@@ -75,7 +75,12 @@ Public Class MenuTests
     <Fact>
     Public Sub Port_and_line_settings_are_written_to_CUSTOMER_INI_and_read_by_a_new_window()
         Harness.Run(Sub(h)
+                        h.StartDrive("S", "232")
                         Dim f As fclsFormMain = h.Show()
+                        ' Auto-detect leaves the port open for the job that follows it.
+                        Dim blnSetup As Boolean = True
+                        f.CommSetup(blnSetup)
+                        Assert.True(f.srlPort.IsOpen)
                         f.mnuCom2.PerformClick()
                         f.mnuRS485.PerformClick()
                         Assert.False(f.mnuCom1.Checked)
