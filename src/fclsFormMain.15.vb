@@ -209,7 +209,6 @@ Partial Public Class fclsFormMain
                             ' shown and blnPos marks a negative reading for the "-" prefix. For
                             ' example, raw 4095 gives 2000, then 1000, shown as "10.00".
                             dblLoop = dblLoop - 1000
-                            blnPos = False
                             If dblLoop < 0 Then
                                 blnPos = True
                             End If
