@@ -1,4 +1,0 @@
-Partial Public Class fclsFormMain
-    Inherits System.Windows.Forms.Form
-
-End Class
