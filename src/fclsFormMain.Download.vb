@@ -18,7 +18,7 @@ Partial Public Class fclsFormMain
         'value format
         Dim sngStroke As Single              'value of LVDT stroke in inches
         Dim sngLead As Single                'value of drive lead in inches
-        Dim intRevs As Single                'value of revolutions to equal full stroke
+        Dim sngRevs As Single                'value of revolutions to equal full stroke
         '------------------------------------------------------------------------------------------
         '----------DEFINE GBESTRPAR ARRAY FOR OLD DOS PORT INSTALLATIONS---------------------------
         '------------------------------------------------------------------------------------------
@@ -29,17 +29,17 @@ Partial Public Class fclsFormMain
         ' return therefore leaves the array empty, and any entry whose option is not matched below
         ' stays Nothing. Index 0 is never filled.
         ReDim gstrPar(32)                           'make parameter array larger
-        intRevs = sngStroke / sngLead               'calculate revolutions
+        sngRevs = sngStroke / sngLead               'calculate revolutions
         ' An empty or zero stroke with a nonzero lead gives 0 revolutions and is rejected here.
-        If intRevs <= 1 Then                        'if revolutions less than 1
+        If sngRevs <= 1 Then                        'if revolutions less than 1
             MessageBox.Show("Motor revolutions must be greater than 1", "Entry error", MessageBoxButtons.OK, MessageBoxIcon.Information) 'display error message
             Return                              'stop routine
         End If
         ' Stroke 4.000 with lead 0.200 gives 20 revolutions, and 10000 / 20 = 500, sent as
         ' "RC0500". Revolutions must exceed 1, so the result stays below 10000 and fits four
         ' digits.
-        intRevs = Fix(10000 / intRevs)
-        strDataset = Format$(intRevs, "0000")           'format string for 4 characters
+        sngRevs = Fix(10000 / sngRevs)
+        strDataset = Format$(sngRevs, "0000")           'format string for 4 characters
 
         '-------------------------------------------------------------------
         '"RC" - RUN CREEP
@@ -444,7 +444,7 @@ Partial Public Class fclsFormMain
         Dim intDataMsg2 As Integer                              'Message data 2
         Dim intDataMsg3 As Integer                              'Message data 3
         Dim intDataMsg4 As Integer                              'Message data 4
-        Dim binData3 As Long                                    'data 3 for binary conversion
+        Dim lngData3 As Long                                    'data 3 for binary conversion
         Dim sngValue1 As Single                                 'value value 1 for binary cvt.
         Dim sngValue2 As Single                                 'value value 2 for binary cvt.
         Dim strData As String                                   'String to be converted to bytes
@@ -480,12 +480,12 @@ Partial Public Class fclsFormMain
         '
         '----------ACCEL DECEL------------------------------------------------------------------------
         intData = hsbAccel.Value                    'Loading directly from accel screen bar
-        Dim ssngValue As Single
-        ssngValue = intData / 6
+        Dim sngScale As Single
+        sngScale = intData / 6
         If intData <> 0 Then
             ' Example with accel 60: 60 / 6 = 10, and 51.2 / 10 = 5.12. The whole part, 5, is sent
             ' as 00 05.
-            intDataMsg1 = Int(51.2 / ssngValue)    'Load int. data 1 for binary conversion
+            intDataMsg1 = Int(51.2 / sngScale)    'Load int. data 1 for binary conversion
             strData = Hex(intDataMsg1)           'convert to hexadecimal==> 00h--> FFh
             strData = strData.PadLeft(4, "0"c)
             strD1 = strData.Substring(0, 2)
@@ -495,8 +495,8 @@ Partial Public Class fclsFormMain
             ' The fraction is scaled by 1000, truncated and multiplied by 65. For 5.12 that is 120
             ' * 65 = 7800 = 1E78, sent as 1E 78. A fraction of up to 999 gives at most 64935,
             ' which fits four hex digits.
-            binData3 = Int((51.2 / ssngValue - intDataMsg1) * 1000) * 65   'load int. data 1 for binary conversion
-            strData = Hex(binData3)           'convert to hexadecimal==> 00h--> FFh
+            lngData3 = Int((51.2 / sngScale - intDataMsg1) * 1000) * 65   'load int. data 1 for binary conversion
+            strData = Hex(lngData3)           'convert to hexadecimal==> 00h--> FFh
             strData = strData.PadLeft(4, "0"c)
             strD1 = strData.Substring(0, 2)
             strD2 = strData.Substring(2, 2)
@@ -759,7 +759,6 @@ Partial Public Class fclsFormMain
 
         Dim bytData1 As Byte                'data 1 for binary conversion
         Dim bytData2 As Byte                'data 2 for binary conversion
-        Dim strCharData As String           'String function
 
         ' Input must be 0 to 65535. A negative value or one above 65535 gives a byte part outside
         ' 0 to 255, and the Byte assignment throws OverflowException. The high byte comes first;
@@ -768,8 +767,7 @@ Partial Public Class fclsFormMain
         bytData2 = intDecimal Mod 256         'load int. data 2 for binary conversion
         ' Chr maps 128 to 255 through the system ANSI code page, so the string turns back into the
         ' same bytes only when it is encoded with that code page.
-        strCharData = Chr(bytData1) & Chr(bytData2)
-        Return strCharData
+        Return Chr(bytData1) & Chr(bytData2)
     End Function
 
     ''' <summary>

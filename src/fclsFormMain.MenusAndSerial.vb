@@ -7,12 +7,12 @@ Partial Public Class fclsFormMain
 
 	'Send single parameters to the drive
 	Public Sub SingleSend(ByVal intIndex As Integer)
-		Dim sngStartTime As Double
-		Dim bytCarry As Integer
+		Dim dblStartTime As Double
+		Dim intCarry As Integer
 		Dim strCID As String
 		Dim strCharID As String
 		Dim intDecID As Integer
-		Dim intLenx As Integer
+		Dim intLowDigit As Integer
 		Dim strRxd As String = ""
         Dim strSend As String
 
@@ -51,8 +51,8 @@ Partial Public Class fclsFormMain
             '---------------------------
 
 			' Timer starts again from 0 at midnight, which also ends this wait.
-			sngStartTime = VB.DateAndTime.Timer + 0.05
-			Do Until (VB.DateAndTime.Timer > sngStartTime Or VB.DateAndTime.Timer < sngStartTime - 1)
+			dblStartTime = VB.DateAndTime.Timer + 0.05
+			Do Until (VB.DateAndTime.Timer > dblStartTime Or VB.DateAndTime.Timer < dblStartTime - 1)
 			Loop
 
 			' The write has already been sent, so the stored string for parameters 21 to 31 is now
@@ -62,26 +62,26 @@ Partial Public Class fclsFormMain
 			Select Case intIndex
 				Case 21 To 31
                     strCID = gstrPar(intIndex).Substring(0, 2)
-					bytCarry = Asc(gstrPar(intIndex).Substring(2, 1))
-					bytCarry = bytCarry - 128
+					intCarry = Asc(gstrPar(intIndex).Substring(2, 1))
+					intCarry = intCarry - 128
 
 					Select Case intIndex
 						Case 21
-							gstrPar(intIndex) = strCID & Chr(bytCarry)
+							gstrPar(intIndex) = strCID & Chr(intCarry)
 
 						Case 22, 23, 24
-							intLenx = Asc(gstrPar(intIndex).Substring(3, 1)) + 48
-							bytCarry = bytCarry + 48
-							gstrPar(intIndex) = strCID & Chr(bytCarry) & Chr(intLenx)
+							intLowDigit = Asc(gstrPar(intIndex).Substring(3, 1)) + 48
+							intCarry = intCarry + 48
+							gstrPar(intIndex) = strCID & Chr(intCarry) & Chr(intLowDigit)
 
 						Case 25, 26, 27, 28, 29, 30, 31
 							strCharID = gstrPar(intIndex).Substring(3, 1)
-							gstrPar(intIndex) = strCID & Chr(bytCarry) & strCharID
+							gstrPar(intIndex) = strCID & Chr(intCarry) & strCharID
 					End Select
 			End Select
 
-			sngStartTime = VB.DateAndTime.Timer + 0.05
-			Do Until (VB.DateAndTime.Timer > sngStartTime Or VB.DateAndTime.Timer < sngStartTime - 1)
+			dblStartTime = VB.DateAndTime.Timer + 0.05
+			Do Until (VB.DateAndTime.Timer > dblStartTime Or VB.DateAndTime.Timer < dblStartTime - 1)
 			Loop
 			'---------------------------
 			With srlPort
@@ -370,35 +370,35 @@ Partial Public Class fclsFormMain
 	End Sub
 	'Universal read command
 
-    Public Sub UniRead(ByRef gblnReceived As Boolean, ByRef strRxData As String, ByVal strTxd As String)
-        Dim sngStartTime As Double
-        Dim intLenx As Integer
+    Public Sub UniRead(ByRef blnReceived As Boolean, ByRef strRxData As String, ByVal strTxd As String)
+        Dim dblStartTime As Double
+        Dim intLength As Integer
         '----------------------------------------
         srlPort.Write(strTxd)
         Do Until srlPort.BytesToWrite = 0
         Loop
         '----------------------------------------
-        sngStartTime = VB.DateAndTime.Timer + 1
-        Do Until VB.DateAndTime.Timer > sngStartTime Or VB.DateAndTime.Timer < sngStartTime - 2 Or gblnReceived
+        dblStartTime = VB.DateAndTime.Timer + 1
+        Do Until VB.DateAndTime.Timer > dblStartTime Or VB.DateAndTime.Timer < dblStartTime - 2 Or blnReceived
         Loop
 
-        If Not gblnReceived And Not gblnFromScan Then
+        If Not blnReceived And Not gblnFromScan Then
             If srlPort.IsOpen Then srlPort.Close()
             MessageBox.Show("Drive is not responding.", "Communication Error", MessageBoxButtons.OK, MessageBoxIcon.Information)
             lblMainStatus.Text = " Upload failure. . ."
             Exit Sub
         End If
 
-        intLenx = gstrRxd.Length
+        intLength = gstrRxd.Length
         ' During a scan an empty reply is not treated as an error.
-        If intLenx = 0 And gblnFromScan Then Exit Sub
+        If intLength = 0 And gblnFromScan Then Exit Sub
         ' RS232 drops the first 4 characters and the last one; RS485 drops only the last. A
         ' 10-character RS232 reply keeps characters 5 to 9. RS232 replies need at least 5
         ' characters and RS485 replies at least 1, or Substring throws.
         If mnuRS232.Checked Then
-            gstrRxd = gstrRxd.Substring(4, intLenx - 5)
+            gstrRxd = gstrRxd.Substring(4, intLength - 5)
         Else
-            gstrRxd = gstrRxd.Substring(0, intLenx - 1)
+            gstrRxd = gstrRxd.Substring(0, intLength - 1)
         End If
 
         strRxData = gstrRxd
@@ -408,14 +408,12 @@ Partial Public Class fclsFormMain
 	Public Sub CommSetup(ByRef blnSetup As Boolean)
 		Dim sngTimetoWait As Double
         Dim blnGetPort As Boolean
-		Dim blnError As Boolean
-		Dim strRxDefaultPort As String
+		Dim strVersionRequest As String
         Dim intAutoDetectCount As Integer = 0
-        Dim strBytes As String
+        Dim strMessage As String
 
 		Try
 			blnGetPort = False
-			blnError = True
 
 			gblnVersionS = False
 			sbpPanel3.Text = "Auto-detecting. . ."
@@ -428,7 +426,7 @@ Partial Public Class fclsFormMain
                 gstrRxd = ""
                 intAutoDetectCount = intAutoDetectCount + 1
                 '"Version 0x0a"
-                strRxDefaultPort = VB.Chr(&H99) & "RV" & Chr(13)
+                strVersionRequest = VB.Chr(&H99) & "RV" & Chr(13)
                 ' Each round makes six tries, waiting 0.2 s after each. The first three send the
                 ' text request, and the remaining three use the binary frame. Up to two rounds
                 ' run.
@@ -440,7 +438,7 @@ Partial Public Class fclsFormMain
                     End With
                     '-----------------------------
                     'autodetecting
-                    srlPort.Write(strRxDefaultPort)
+                    srlPort.Write(strVersionRequest)
                     Do Until srlPort.BytesToWrite = 0
                     Loop
                     sngTimetoWait = VB.DateAndTime.Timer + 0.2
@@ -452,7 +450,7 @@ Partial Public Class fclsFormMain
                     If gstrRxd.Length > 4 Then Exit For
                     gstrRxd = ""
                     If intCount = 3 Then
-                        strRxDefaultPort = VB.Chr(&H99) & Chr(&H3) & Chr(0) & Chr(&H3F) & Chr(0) & Chr(1) & VB.Chr(&HA8) & Chr(30)
+                        strVersionRequest = VB.Chr(&H99) & Chr(&H3) & Chr(0) & Chr(&H3F) & Chr(0) & Chr(1) & VB.Chr(&HA8) & Chr(30)
                     End If
                 Next
 
@@ -504,13 +502,13 @@ Partial Public Class fclsFormMain
             Loop Until blnGetPort Or intAutoDetectCount = 2
 
             If blnGetPort = False Then
-                strBytes = "Unit is not responding." & vbCrLf
-                strBytes = strBytes & "Verify cable and connections, unit is powered up?"
-                MessageBox.Show(strBytes, "Auto-Detect - failed", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                strMessage = "Unit is not responding." & vbCrLf
+                strMessage = strMessage & "Verify cable and connections, unit is powered up?"
+                MessageBox.Show(strMessage, "Auto-Detect - failed", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 sbpPanel3.Text = "Auto-detect failed"
                 blnSetup = False
 
-            ElseIf blnGetPort = blnError Then
+            Else
                 ' Under Option Compare Text this also matches "r". ID "09" gives address byte &H99
                 ' in SingleSend.
                 If gstrVersion.Substring(1, 1) = "R" And txtIDNumber.Text = "99" Then
@@ -589,11 +587,11 @@ Partial Public Class fclsFormMain
 		End Select
 	End Sub
 
-	Public Sub AllCurrentHsb(ByVal bytindex As Byte)
+	Public Sub AllCurrentHsb(ByVal bytIndex As Byte)
 		Dim intCurrentHex As Integer
 		Dim sngCurAmps As Single
 
-		Select Case bytindex
+		Select Case bytIndex
 			Case 1
 				intCurrentHex = hsbCurrentPeak.Value
 			Case 2
@@ -617,7 +615,7 @@ Partial Public Class fclsFormMain
 			End If
 		End If
 
-		Select Case bytindex
+		Select Case bytIndex
 			Case 1
 				lblCurrentPeak.Text = Format(sngCurAmps, "00.00")
 			Case 2
@@ -692,12 +690,10 @@ Partial Public Class fclsFormMain
     ''' </summary>
     Public Sub MainErrTrap()
         Dim strErrMsg As String
-        Dim intErrNumber As Integer
         If srlPort.IsOpen Then srlPort.Close()
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
         strErrMsg = "Error #"
-        intErrNumber = Err.Number
-        strErrMsg = strErrMsg & intErrNumber.ToString & vbCrLf
+        strErrMsg = strErrMsg & Err.Number.ToString & vbCrLf
         strErrMsg = strErrMsg & Err.Description
 
         Select Case Err.Number
@@ -744,19 +740,19 @@ Partial Public Class fclsFormMain
         Dim bytProcChar As Byte
         Dim bytData() As Byte
         Dim bytIndex As Byte
-        Dim bytCarryFlag As Boolean
-        Dim strCodeBuff(2) As Byte
+        Dim blnCarryFlag As Boolean
+        Dim bytPolynomial(2) As Byte
         Dim bytLength As Byte
 
         ReDim bytData(2)
         bytLength = strHexData.Length
 
         For bytIndex = 1 To 2
-            bytData(bytIndex) = &HFFS
+            bytData(bytIndex) = &HFF
         Next
 
-        strCodeBuff(1) = &HA0
-        strCodeBuff(2) = &H1
+        bytPolynomial(1) = &HA0
+        bytPolynomial(2) = &H1
 
         For bytChkCode As Byte = 0 To bytLength - 1
             bytProcChar = Asc(strHexData.Substring(bytChkCode, 1))
@@ -769,16 +765,16 @@ Partial Public Class fclsFormMain
                 ' bit 7 of the low byte, and the bit leaving the low byte decides whether the XOR
                 ' is applied.
                 For bytIndex = 1 To 2
-                    bytData(bytIndex) = ShiftRight(bytData(bytIndex), bytCarryFlag)
+                    bytData(bytIndex) = ShiftRight(bytData(bytIndex), blnCarryFlag)
                 Next
 
-                If bytCarryFlag Then
+                If blnCarryFlag Then
                     For bytIndex = 1 To 2
-                        bytData(bytIndex) = strCodeBuff(bytIndex) Xor bytData(bytIndex)
+                        bytData(bytIndex) = bytPolynomial(bytIndex) Xor bytData(bytIndex)
                     Next
                 End If
                 'reset carry flag
-                bytCarryFlag = False
+                blnCarryFlag = False
             Next
         Next
         ' The low byte comes first in the returned two-character string.
@@ -866,6 +862,4 @@ Partial Public Class fclsFormMain
         lblSpdHome.BackColor = Color.White
 
     End Sub
-#Region "Friend Windows Controls"
-#End Region
 End Class

@@ -12,11 +12,11 @@ Partial Public Class fclsFormMain
     Public Sub OmniRead(ByVal bytStartAddr As Byte, ByVal bytRegisters As Byte, ByRef strRxData As String)
 
         Dim bytCount As Byte
-        Dim dlyRxTime As Double   '-- Transmission delay
-        Dim strAddr As String = ""
+        Dim dblRxTime As Double   '-- Transmission delay
+        Dim strCRC As String = ""
         Dim bytSetting As Byte = 3
-        ' Integer despite the prefix. The ID box is read as hex.
-        Dim bytHostIDNr As Integer = Val("&H" & txtIDNumber.Text)
+        ' The ID box is read as hex.
+        Dim intHostIDNr As Integer = Val("&H" & txtIDNumber.Text)
         Dim strTxData As String
 
         Try
@@ -36,7 +36,7 @@ Partial Public Class fclsFormMain
             ' A read starting at register 62 is always sent to ID 153, whatever the ID box holds.
             If bytStartAddr = 62 Then
                 '-- After read to pcode file
-                bytHostIDNr = 153
+                intHostIDNr = 153
             End If
 
 
@@ -53,9 +53,9 @@ Partial Public Class fclsFormMain
             ' Frame: ID, setting (3, or 4 from Monitor), start address as two bytes with a zero
             ' high byte, register count as two bytes with a zero high byte, then the CRC from
             ' CRC16.
-            strTxData = Chr(bytHostIDNr) & Chr(bytSetting) & vbNullChar & _
+            strTxData = Chr(intHostIDNr) & Chr(bytSetting) & vbNullChar & _
                         Chr(bytStartAddr) & vbNullChar & Chr(bytRegisters)
-            Call CRC16(strTxData, strAddr)
+            Call CRC16(strTxData, strCRC)
 
 
             '-- Buffer size and global reception length
@@ -69,16 +69,16 @@ Partial Public Class fclsFormMain
                     .DiscardInBuffer() : .DiscardOutBuffer()
                 End With
 
-                srlPort.Write(strTxData & strAddr)
+                srlPort.Write(strTxData & strCRC)
 
                 '-- Transmission delay (seconds)
-                dlyRxTime = DateAndTime.Timer + 0.5
+                dblRxTime = DateAndTime.Timer + 0.5
 
                 Do
                     ' Busy-waits up to half a second. Only a change to gblnWaiting made outside
                     ' this method ends it early.
                     If Not gblnWaiting Then Exit Do
-                Loop Until DateAndTime.Timer >= dlyRxTime Or DateAndTime.Timer < dlyRxTime - 1
+                Loop Until DateAndTime.Timer >= dblRxTime Or DateAndTime.Timer < dblRxTime - 1
 
                 If Not gblnFromScan Then
                     If gblnWaiting = True Or gblnOkCRC = False Then Call WaitOKCRC()
@@ -126,10 +126,10 @@ Partial Public Class fclsFormMain
         Dim bytWkByte As Byte
 
         '-- Integer variables
-        Dim ScaleDiff As Integer
+        Dim intValue As Integer
 
         '-- Single variables
-        Dim sglUnit As Single
+        Dim sngUnit As Single
 
         '-- String variables
         Dim strIn As String
@@ -142,7 +142,7 @@ Partial Public Class fclsFormMain
         Dim EndChar As String
 
         '-- Array
-        Dim s(33) As String  '-- Holds first 33 lines
+        Dim strLines(33) As String  '-- Holds first 33 lines
 
         '-- Arrays are 0 based, start in line 1
         strIn = ""
@@ -162,7 +162,7 @@ Partial Public Class fclsFormMain
             ' FileOpen on number 1 fails.
             FileOpen(1, strSelectedFile, OpenMode.Input, OpenAccess.Read)
             For bytCounter = 1 To 33
-                Input(1, s(bytCounter))
+                Input(1, strLines(bytCounter))
             Next
 
             Input(1, strRevPrcs) ' File Version is line 34
@@ -196,63 +196,63 @@ Partial Public Class fclsFormMain
             '------------------
             '-- Scroll 1, p1
             '------------------
-            sglUnit = Val(s(2).Substring(10, 2))
+            sngUnit = Val(strLines(2).Substring(10, 2))
             ' Maps the file's 00-99 onto 0-2047. Example: 50 gives 1033.8, stored as 1034. A
             ' result outside the bar's range throws into FileErrTrap.
-            hsbSpdExt.Value = 2047 * sglUnit / 99
+            hsbSpdExt.Value = 2047 * sngUnit / 99
 
 
             '------------------
             '-- Scroll 2, p1
             '------------------
-            ScaleDiff = Val(s(3).Substring(10, 2))
+            intValue = Val(strLines(3).Substring(10, 2))
             ' Maps 00-99 onto 0-255. Example: 99 gives 255.
-            hsbGainScale.Value = 255 * ScaleDiff / 99
+            hsbGainScale.Value = 255 * intValue / 99
 
 
             '------------------
             '-- Scroll 3, p1
             '------------------
-            sglUnit = Val(s(4).Substring(10, 2))
-            hsbCurrentPeak.Value = 2047 * sglUnit / 99
+            sngUnit = Val(strLines(4).Substring(10, 2))
+            hsbCurrentPeak.Value = 2047 * sngUnit / 99
 
 
             '------------------
             '-- Scroll 4, p1
             '------------------
-            ScaleDiff = Val(s(5).Substring(10, s(5).Length - 10))
-            hsbGainProp.Value = ScaleDiff
+            intValue = Val(strLines(5).Substring(10, strLines(5).Length - 10))
+            hsbGainProp.Value = intValue
 
 
             '------------------
             '-- Scroll 5, p1
             '------------------
-            ScaleDiff = Val(s(6).Substring(10, s(6).Length - 10))
-            hsbGainIntg.Value = ScaleDiff
+            intValue = Val(strLines(6).Substring(10, strLines(6).Length - 10))
+            hsbGainIntg.Value = intValue
 
 
             '------------------
             '-- Scroll 6, p1
             '------------------
-            ScaleDiff = Val(s(7).Substring(10, s(7).Length - 10))
-            hsbGainDerv.Value = ScaleDiff
+            intValue = Val(strLines(7).Substring(10, strLines(7).Length - 10))
+            hsbGainDerv.Value = intValue
 
 
             '------------------
             '-- Scroll 7, p1
             '------------------
-            sglUnit = Val(s(8).Substring(10, 2))
-            hsbSpdHome.Value = 2047 * sglUnit / 99
+            sngUnit = Val(strLines(8).Substring(10, 2))
+            hsbSpdHome.Value = 2047 * sngUnit / 99
 
 
             '------------------
             '-- Scroll 8, p1
             '------------------
-            sglUnit = Val(s(9).Substring(10, 2))
-            hsbCurrentHome.Value = 2047 * sglUnit / 99
+            sngUnit = Val(strLines(9).Substring(10, 2))
+            hsbCurrentHome.Value = 2047 * sngUnit / 99
 
             ' Any code other than 00-03 leaves the previous option selected.
-            Select Case s(10).Substring(10, 2)
+            Select Case strLines(10).Substring(10, 2)
                 Case "00" : optFailExt.Checked = True
                 Case "01" : optFailRet.Checked = True
                 Case "02" : optFailHold.Checked = True
@@ -262,7 +262,7 @@ Partial Public Class fclsFormMain
             '------------------
             '-- Scroll 9, p1
             '------------------
-            strOffset = s(11).Substring(10, 3)
+            strOffset = strLines(11).Substring(10, 3)
             ' Example: "050" gives 255.
             hsbOffset.Value = Val(strOffset) * 5.1
 
@@ -270,39 +270,39 @@ Partial Public Class fclsFormMain
             '------------------
             '-- Scroll 10, p1
             '------------------
-            ScaleDiff = Val(s(12).Substring(10, 2))
-            hsbDeadband.Value = 255 * ScaleDiff / 99
+            intValue = Val(strLines(12).Substring(10, 2))
+            hsbDeadband.Value = 255 * intValue / 99
 
 
             '------------------
             '-- Scroll 11, p1
             '------------------
-            sglUnit = Val(s(13).Substring(10, 2))
-            hsbSpdMoveLOR.Value = 2047 * sglUnit / 99
+            sngUnit = Val(strLines(13).Substring(10, 2))
+            hsbSpdMoveLOR.Value = 2047 * sngUnit / 99
 
 
             '------------------
             '-- Scroll 12, p1
             '------------------
-            sglUnit = Val(s(14).Substring(10, 2))
-            hsbSpdRet.Value = 2047 * sglUnit / 99
+            sngUnit = Val(strLines(14).Substring(10, 2))
+            hsbSpdRet.Value = 2047 * sngUnit / 99
 
 
             '------------------
             '-- Scroll 13, p1
             '------------------
-            ScaleDiff = Val(s(15).Substring(10, 4))
+            intValue = Val(strLines(15).Substring(10, 4))
             ' Example: 0150 gives 750. 0300 gives 1500, which is capped to 1000.
-            ScaleDiff = ScaleDiff * 5
+            intValue = intValue * 5
 
-            If ScaleDiff > 1000 Then ScaleDiff = 1000    '-- MPH --  Max Accel/Decel = 1000
-            hsbAccel.Value = ScaleDiff
+            If intValue > 1000 Then intValue = 1000    '-- MPH --  Max Accel/Decel = 1000
+            hsbAccel.Value = intValue
 
 
             '------------------
             '-- Scroll 1, p2
             '------------------
-            bytAscii = Val("&H" & s(16).Substring(10, 2))
+            bytAscii = Val("&H" & strLines(16).Substring(10, 2))
 
             '-- "1" for duplex
             If BitSet(bytAscii).Substring(6, 1) = "1" Then
@@ -361,30 +361,30 @@ Partial Public Class fclsFormMain
             '------------------
             '-- Scroll 14, p2
             '------------------
-            sglUnit = Val(s(17).Substring(10, 2))
-            hsbCurrentSeat.Value = 2047 * sglUnit / 99
+            sngUnit = Val(strLines(17).Substring(10, 2))
+            hsbCurrentSeat.Value = 2047 * sngUnit / 99
 
 
             '------------------
             '-- Scroll 15, p2
             '------------------
-            strOffset = s(18).Substring(10, 4)
-            ScaleDiff = Val("&H" & strOffset)
-            hsbCutoffLT.Value = ScaleDiff
+            strOffset = strLines(18).Substring(10, 4)
+            intValue = Val("&H" & strOffset)
+            hsbCutoffLT.Value = intValue
 
 
             '------------------
             '-- Scroll 16, p2
             '------------------
-            strOffset = s(19).Substring(10, 4)
-            ScaleDiff = Val("&H" & strOffset)
-            hsbCutoffUT.Value = ScaleDiff
+            strOffset = strLines(19).Substring(10, 4)
+            intValue = Val("&H" & strOffset)
+            hsbCutoffUT.Value = intValue
 
 
             '------------------
             '-- Scroll 17, p2
             '------------------
-            strOffset = s(20).Substring(10, 4)
+            strOffset = strLines(20).Substring(10, 4)
 
             If optFollow420.Checked = True And Val(strOffset) = 0 Then
                 hsbPositionSer.Value = 818
@@ -396,21 +396,21 @@ Partial Public Class fclsFormMain
             '------------------
             '-- Scroll 18, p2
             '------------------
-            strOffset = s(21).Substring(10, 4)
+            strOffset = strLines(21).Substring(10, 4)
             hsbPositionRet.Value = Val("&H" & strOffset)
 
 
             '------------------
             '-- Scroll 19, p2
             '------------------
-            strOffset = s(22).Substring(10, 4)
+            strOffset = strLines(22).Substring(10, 4)
             hsbPositionExt.Value = Val("&H" & strOffset)
 
 
             '--------------------
             '-- Command 20, p2
             '--------------------
-            MagChar = s(25).Substring(10, 1)
+            MagChar = strLines(25).Substring(10, 1)
 
             If MagChar = "0" Then
                 nudMPoles.Value = 8
@@ -429,22 +429,22 @@ Partial Public Class fclsFormMain
             '------------------
             '-- Scroll 21, p2
             '------------------
-            strOffset = s(26).Substring(10, 4)
+            strOffset = strLines(26).Substring(10, 4)
             hsbOffsetHome.Value = Val("&H" & strOffset)
 
 
             '------------------
             '-- Scroll 22, p2
             '------------------
-            strOffset = s(27).Substring(10, 4)
+            strOffset = strLines(27).Substring(10, 4)
             hsbPositionEmg.Value = Val("&H" & strOffset)
 
 
             '------------------
             '-- Scroll 23, p2
             '------------------
-            ScaleDiff = Val("&H" & s(28).Substring(10, 2))
-            hsbPwrOnDelay.Value = ScaleDiff
+            intValue = Val("&H" & strLines(28).Substring(10, 2))
+            hsbPwrOnDelay.Value = intValue
             '------------------
             '-- Check boxes, p2
             '------------------
@@ -453,62 +453,62 @@ Partial Public Class fclsFormMain
             Call FaultUncheck()
 
             '-- Display faults of first section
-            bytFlags = Val("&H" & s(30).Substring(10, 2))
+            bytFlags = Val("&H" & strLines(30).Substring(10, 2))
             ' Each fault line holds two hex bytes: characters 10-11 fill bytFlags and 12-13 fill
             ' bytWkByte. FaultUncheck must run first, because these lines only ever set boxes,
             ' never clear them.
-            bytWkByte = Val("&H" & s(30).Substring(12, 2))
+            bytWkByte = Val("&H" & strLines(30).Substring(12, 2))
 
             '-- 12-22-04  Delay in fault counter output be tied to word 33.
-            If BitSet(bytWkByte).ToString.Substring(7, 1) = "1" Then chkFltOutput13.Checked = True
-            If BitSet(bytWkByte).ToString.Substring(6, 1) = "1" Then chkFltOutput12.Checked = True
-            If BitSet(bytWkByte).ToString.Substring(5, 1) = "1" Then chkFltOutput11.Checked = True
-            If BitSet(bytWkByte).ToString.Substring(3, 1) = "1" Then chkFltOutput23.Checked = True
-            If BitSet(bytWkByte).ToString.Substring(2, 1) = "1" Then chkFltOutput22.Checked = True
-            If BitSet(bytWkByte).ToString.Substring(1, 1) = "1" Then chkFltOutput21.Checked = True
+            If BitSet(bytWkByte).Substring(7, 1) = "1" Then chkFltOutput13.Checked = True
+            If BitSet(bytWkByte).Substring(6, 1) = "1" Then chkFltOutput12.Checked = True
+            If BitSet(bytWkByte).Substring(5, 1) = "1" Then chkFltOutput11.Checked = True
+            If BitSet(bytWkByte).Substring(3, 1) = "1" Then chkFltOutput23.Checked = True
+            If BitSet(bytWkByte).Substring(2, 1) = "1" Then chkFltOutput22.Checked = True
+            If BitSet(bytWkByte).Substring(1, 1) = "1" Then chkFltOutput21.Checked = True
 
             '--Display faults of second section
             '-- Delay is tied to last word
-            If BitSet(bytFlags).ToString.Substring(7, 1) = "1" Then chkFltOutput33.Checked = True
-            If BitSet(bytFlags).ToString.Substring(6, 1) = "1" Then chkFltOutput32.Checked = True
-            If BitSet(bytFlags).ToString.Substring(5, 1) = "1" Then chkFltOutput31.Checked = True
-            If BitSet(bytFlags).ToString.Substring(3, 1) = "1" Then chkFltOutput43.Checked = True
-            If BitSet(bytFlags).ToString.Substring(2, 1) = "1" Then chkFltOutput42.Checked = True
-            If BitSet(bytFlags).ToString.Substring(1, 1) = "1" Then chkFltOutput41.Checked = True
+            If BitSet(bytFlags).Substring(7, 1) = "1" Then chkFltOutput33.Checked = True
+            If BitSet(bytFlags).Substring(6, 1) = "1" Then chkFltOutput32.Checked = True
+            If BitSet(bytFlags).Substring(5, 1) = "1" Then chkFltOutput31.Checked = True
+            If BitSet(bytFlags).Substring(3, 1) = "1" Then chkFltOutput43.Checked = True
+            If BitSet(bytFlags).Substring(2, 1) = "1" Then chkFltOutput42.Checked = True
+            If BitSet(bytFlags).Substring(1, 1) = "1" Then chkFltOutput41.Checked = True
 
             '-- Display faults of third section
-            bytFlags = Val("&H" & s(31).Substring(10, 2))
+            bytFlags = Val("&H" & strLines(31).Substring(10, 2))
             ' The third section uses this line's low byte and the fourth uses its high byte.
             ' Positions 0 and 4 of each byte are never read.
-            bytWkByte = Val("&H" & s(31).Substring(12, 2))
+            bytWkByte = Val("&H" & strLines(31).Substring(12, 2))
 
-            If BitSet(bytWkByte).ToString.Substring(7, 1) = "1" Then chkFltOutput53.Checked = True
-            If BitSet(bytWkByte).ToString.Substring(6, 1) = "1" Then chkFltOutput52.Checked = True
-            If BitSet(bytWkByte).ToString.Substring(5, 1) = "1" Then chkFltOutput51.Checked = True
-            If BitSet(bytWkByte).ToString.Substring(3, 1) = "1" Then chkFltOutput63.Checked = True
-            If BitSet(bytWkByte).ToString.Substring(2, 1) = "1" Then chkFltOutput62.Checked = True
-            If BitSet(bytWkByte).ToString.Substring(1, 1) = "1" Then chkFltOutput61.Checked = True
+            If BitSet(bytWkByte).Substring(7, 1) = "1" Then chkFltOutput53.Checked = True
+            If BitSet(bytWkByte).Substring(6, 1) = "1" Then chkFltOutput52.Checked = True
+            If BitSet(bytWkByte).Substring(5, 1) = "1" Then chkFltOutput51.Checked = True
+            If BitSet(bytWkByte).Substring(3, 1) = "1" Then chkFltOutput63.Checked = True
+            If BitSet(bytWkByte).Substring(2, 1) = "1" Then chkFltOutput62.Checked = True
+            If BitSet(bytWkByte).Substring(1, 1) = "1" Then chkFltOutput61.Checked = True
 
             '--Display faults of fourth section
-            If BitSet(bytFlags).ToString.Substring(7, 1) = "1" Then chkFltOutput73.Checked = True
-            If BitSet(bytFlags).ToString.Substring(6, 1) = "1" Then chkFltOutput72.Checked = True
-            If BitSet(bytFlags).ToString.Substring(5, 1) = "1" Then chkFltOutput71.Checked = True
-            If BitSet(bytFlags).ToString.Substring(3, 1) = "1" Then chkFltOutput83.Checked = True
-            If BitSet(bytFlags).ToString.Substring(2, 1) = "1" Then chkFltOutput82.Checked = True
-            If BitSet(bytFlags).ToString.Substring(1, 1) = "1" Then chkFltOutput81.Checked = True
+            If BitSet(bytFlags).Substring(7, 1) = "1" Then chkFltOutput73.Checked = True
+            If BitSet(bytFlags).Substring(6, 1) = "1" Then chkFltOutput72.Checked = True
+            If BitSet(bytFlags).Substring(5, 1) = "1" Then chkFltOutput71.Checked = True
+            If BitSet(bytFlags).Substring(3, 1) = "1" Then chkFltOutput83.Checked = True
+            If BitSet(bytFlags).Substring(2, 1) = "1" Then chkFltOutput82.Checked = True
+            If BitSet(bytFlags).Substring(1, 1) = "1" Then chkFltOutput81.Checked = True
 
 
             '------------------
             '-- Scroll 23, p2
             '------------------
-            strOffset = s(32).Substring(10, 4)
+            strOffset = strLines(32).Substring(10, 4)
             hsbFollowError.Value = Val("&H" & strOffset)
 
 
             '------------------
             '-- Scroll 24, p2
             '------------------
-            strOffset = s(33).Substring(10, 4)
+            strOffset = strLines(33).Substring(10, 4)
 
             '-- 1 unit of file = 1 count = 10.92 microsecond
             hsbFaultDelay.Value = (Val("&H" & strOffset) / 10.92) * 4.094

@@ -14,8 +14,7 @@ Partial Public Class fclsFormMain
     '*DATE:       06/29/09  *
     '************************
     Public Sub InitRead()
-        Dim bytPortLoop As Byte
-        Dim strMsg As String
+        Dim bytLineType As Byte
         Dim strFile As String = "CUSTOMER.INI"
 
 
@@ -36,7 +35,7 @@ Partial Public Class fclsFormMain
             FileClose(2)
 
             'Line type
-            bytPortLoop = CType(gstrLine.Substring(9, 1), Byte)
+            bytLineType = gstrLine.Substring(9, 1)
 
             'Menu option
             Select Case gstrOption.Substring(8, 3)
@@ -68,7 +67,7 @@ Partial Public Class fclsFormMain
                     mnuCom5.Checked = True
             End Select
             'line type
-            Select Case bytPortLoop
+            Select Case bytLineType
                 ' Only 0 and 1 are handled. Any other digit leaves both menus and the status text
                 ' as they were.
                 Case 0
@@ -89,9 +88,7 @@ Partial Public Class fclsFormMain
                 .BaudRate = 19200
             End With
 
-            strMsg = "  Port setting: " & gstrPort.Substring(8, 4) & "  "
-
-            StatusBar1.Panels.Item(1).Text = strMsg
+            StatusBar1.Panels.Item(1).Text = "  Port setting: " & gstrPort.Substring(8, 4) & "  "
 
         Catch eFile As Exception
             'Close file open
@@ -247,13 +244,10 @@ Partial Public Class fclsFormMain
     '*************************
     Public Sub ScaleFactor()
         Dim sngStroke As Single
-        Dim intOffset As Integer
 
         ' Val reads up to the first non-numeric character. Text with no leading number gives 0 and
         ' so zero scale factors.
-        sngStroke = CType(Val(txtStroke.Text), Single)
-
-        intOffset = hsbOffset.Value
+        sngStroke = Val(txtStroke.Text)
 
         'Stroke Calibration
         Select Case gstrVersion.Substring(gstrVersion.Length - 1, 1)
@@ -335,42 +329,42 @@ Partial Public Class fclsFormMain
     '*REASON       :Add Slide Pos   *
     '*********************************
     Public Sub DataUpload(ByVal strHexData As String)
-        Dim intHighByte As Byte
-        Dim intLowByte As Byte
+        Dim bytHighByte As Byte
+        Dim bytLowByte As Byte
         Dim sngStroke As Single
         Dim sngLead As Single
-        Dim longPosWhole As Long
+        Dim lngPosWhole As Long
 
 
         'Check for length
         If strHexData.Length <> 74 Then Exit Sub
 
         'Gain Prop. -high
-        intHighByte = CInt(Asc(strHexData.Substring(0, 1)))
+        bytHighByte = Asc(strHexData.Substring(0, 1))
         'Gain Prop. -low
-        intLowByte = CInt(Asc(strHexData.Substring(1, 1)))
+        bytLowByte = Asc(strHexData.Substring(1, 1))
         ' Each field is two characters, high first: 0x01 and 0x2C give 300. A value outside the
         ' bar's Minimum to Maximum throws, nothing here catches it, and the rest of the block is
         ' skipped.
-        hsbGainProp.Value = intHighByte * 256 + intLowByte
+        hsbGainProp.Value = bytHighByte * 256 + bytLowByte
 
         'Gain Int. -high
-        intHighByte = CInt(Asc(strHexData.Substring(2, 1)))
+        bytHighByte = Asc(strHexData.Substring(2, 1))
         'Gain Int. -low
-        intLowByte = CInt(Asc(strHexData.Substring(3, 1)))
-        hsbGainIntg.Value = intHighByte * 256 + intLowByte
+        bytLowByte = Asc(strHexData.Substring(3, 1))
+        hsbGainIntg.Value = bytHighByte * 256 + bytLowByte
 
         'Gain Deriv. -high
-        intHighByte = CInt(Asc(strHexData.Substring(4, 1)))
+        bytHighByte = Asc(strHexData.Substring(4, 1))
         'Gain Deriv. -low
-        intLowByte = CInt(Asc(strHexData.Substring(5, 1)))
-        hsbGainDerv.Value = intHighByte * 256 + intLowByte
+        bytLowByte = Asc(strHexData.Substring(5, 1))
+        hsbGainDerv.Value = bytHighByte * 256 + bytLowByte
 
         'Current Peak. -high
-        intHighByte = CInt(Asc(strHexData.Substring(6, 1)))
+        bytHighByte = Asc(strHexData.Substring(6, 1))
         'Current Peak -low
-        intLowByte = CInt(Asc(strHexData.Substring(7, 1)))
-        hsbCurrentPeak.Value = intHighByte * 256 + intLowByte
+        bytLowByte = Asc(strHexData.Substring(7, 1))
+        hsbCurrentPeak.Value = bytHighByte * 256 + bytLowByte
 
         'Retrieving Offset: Whole and fractional
         'These two kind of binds together
@@ -378,112 +372,110 @@ Partial Public Class fclsFormMain
         'Then we convert the bytes into decimal using Val()
 
         'Offset     -high
-        longPosWhole = CByte(Asc(strHexData.Substring(8, 1)))
+        lngPosWhole = CByte(Asc(strHexData.Substring(8, 1)))
         'Offset -low
-        intLowByte = CInt(Asc(strHexData.Substring(9, 1)))
+        bytLowByte = Asc(strHexData.Substring(9, 1))
 
-        longPosWhole = longPosWhole * 256 + intLowByte
+        lngPosWhole = lngPosWhole * 256 + bytLowByte
 
         ' Val on a "&H" string of up to four hex digits yields a signed 16-bit value, so the two
         ' bytes come back as a two's-complement offset. 0xFFCE gives -50 and 0x0032 gives 50,
-        ' where longPosWhole itself would be 65486 and out of the bar's range.
-        hsbOffset.Value = CInt(Val("&H" & Hex(longPosWhole)))
+        ' where lngPosWhole itself would be 65486 and out of the bar's range.
+        hsbOffset.Value = CInt(Val("&H" & Hex(lngPosWhole)))
 
 
         'Offset Home     -high
-        longPosWhole = CByte(Asc(strHexData.Substring(14, 1)))
+        lngPosWhole = CByte(Asc(strHexData.Substring(14, 1)))
         'Offset Home -low
-        intLowByte = CInt(Asc(strHexData.Substring(15, 1)))
+        bytLowByte = Asc(strHexData.Substring(15, 1))
 
-        longPosWhole = longPosWhole * 256 + intLowByte
+        lngPosWhole = lngPosWhole * 256 + bytLowByte
 
         ' Same signed 16-bit decode as the driver offset above.
-        hsbOffsetHome.Value = CInt(Val("&H" & Hex(longPosWhole)))
+        hsbOffsetHome.Value = CInt(Val("&H" & Hex(lngPosWhole)))
 
         'Retrieve Resistance to zero
-        intLowByte = Asc(strHexData.Substring(21, 1))
+        bytLowByte = Asc(strHexData.Substring(21, 1))
 
-        If BitSet(intLowByte).ToString.Substring(4, 1) = "1" Then
+        If BitSet(bytLowByte).Substring(4, 1) = "1" Then
             chkResZero.Checked = True
         Else
             chkResZero.Checked = False
         End If
 
         'Gain Scale Factor -high
-        intHighByte = CInt(Asc(strHexData.Substring(22, 1)))
+        bytHighByte = Asc(strHexData.Substring(22, 1))
         'Gain Scale Factor -low
-        intLowByte = CInt(Asc(strHexData.Substring(23, 1)))
-        hsbGainScale.Value = intHighByte * 256 + intLowByte
+        bytLowByte = Asc(strHexData.Substring(23, 1))
+        hsbGainScale.Value = bytHighByte * 256 + bytLowByte
 
         'Speed Extension -high
-        intHighByte = CInt(Asc(strHexData.Substring(24, 1)))
+        bytHighByte = Asc(strHexData.Substring(24, 1))
         'Speed Extension -low
-        intLowByte = CInt(Asc(strHexData.Substring(25, 1)))
-        hsbSpdExt.Value = intHighByte * 256 + intLowByte
+        bytLowByte = Asc(strHexData.Substring(25, 1))
+        hsbSpdExt.Value = bytHighByte * 256 + bytLowByte
 
         'Deadband -high
-        intHighByte = CInt(Asc(strHexData.Substring(26, 1)))
+        bytHighByte = Asc(strHexData.Substring(26, 1))
         'Deadband -low
-        intLowByte = CInt(Asc(strHexData.Substring(27, 1)))
-        hsbDeadband.Value = intHighByte * 256 + intLowByte
+        bytLowByte = Asc(strHexData.Substring(27, 1))
+        hsbDeadband.Value = bytHighByte * 256 + bytLowByte
 
         'Speed HOme -high
-        intHighByte = CInt(Asc(strHexData.Substring(28, 1)))
+        bytHighByte = Asc(strHexData.Substring(28, 1))
         'Speed Home -low
-        intLowByte = CInt(Asc(strHexData.Substring(29, 1)))
-        hsbSpdHome.Value = intHighByte * 256 + intLowByte
+        bytLowByte = Asc(strHexData.Substring(29, 1))
+        hsbSpdHome.Value = bytHighByte * 256 + bytLowByte
 
         'Current Home
         'Get the 2 bytes
-        Dim strBits As String = Mid$(strHexData, 31, 2)
-
-        intHighByte = CInt(Asc(strHexData.Substring(30, 1)))
+        bytHighByte = Asc(strHexData.Substring(30, 1))
         'Current Home -low
-        intLowByte = CInt(Asc(strHexData.Substring(31, 1)))
+        bytLowByte = Asc(strHexData.Substring(31, 1))
 
-        hsbCurrentHome.Value = intHighByte * 256 + intLowByte
+        hsbCurrentHome.Value = bytHighByte * 256 + bytLowByte
 
         'Gate Fail        -high
-        intLowByte = CInt(Asc(strHexData.Substring(33, 1)))
+        bytLowByte = Asc(strHexData.Substring(33, 1))
 
         ' Only the second character of this field is used. Values other than 0 to 3 leave the
         ' options as they were.
-        Select Case intLowByte
-            Case Is = 0
+        Select Case bytLowByte
+            Case 0
                 optFailExt.Checked = True
-            Case Is = 1
+            Case 1
                 optFailRet.Checked = True
-            Case Is = 2
+            Case 2
                 optFailHold.Checked = True
-            Case Is = 3
+            Case 3
                 optFailDisengage.Checked = True
         End Select
 
         'I Seat-high
-        intHighByte = CInt(Asc(strHexData.Substring(34, 1)))
+        bytHighByte = Asc(strHexData.Substring(34, 1))
         'I Seat-low
-        intLowByte = CInt(Asc(strHexData.Substring(35, 1)))
-        hsbCurrentSeat.Value = intHighByte * 256 + intLowByte
+        bytLowByte = Asc(strHexData.Substring(35, 1))
+        hsbCurrentSeat.Value = bytHighByte * 256 + bytLowByte
 
         'Spd Move Low-or-retract
-        intHighByte = CInt(Asc(strHexData.Substring(36, 1)))
-        intLowByte = CInt(Asc(strHexData.Substring(37, 1)))
-        hsbSpdMoveLOR.Value = intHighByte * 256 + intLowByte
+        bytHighByte = Asc(strHexData.Substring(36, 1))
+        bytLowByte = Asc(strHexData.Substring(37, 1))
+        hsbSpdMoveLOR.Value = bytHighByte * 256 + bytLowByte
 
         'Op Speed Ret
-        intHighByte = CInt(Asc(strHexData.Substring(38, 1)))
-        intLowByte = CInt(Asc(strHexData.Substring(39, 1)))
-        hsbSpdRet.Value = intHighByte * 256 + intLowByte
+        bytHighByte = Asc(strHexData.Substring(38, 1))
+        bytLowByte = Asc(strHexData.Substring(39, 1))
+        hsbSpdRet.Value = bytHighByte * 256 + bytLowByte
 
         'Home Option
-        intLowByte = CInt(Asc(strHexData.Substring(41, 1)))
+        bytLowByte = Asc(strHexData.Substring(41, 1))
 
         ' A "1" at position 0 selects stall-limit homing, and the pair at positions 4 and 5 is
         ' then ignored.
-        If BitSet(intLowByte).ToString.Substring(0, 1) = "1" Then
+        If BitSet(bytLowByte).Substring(0, 1) = "1" Then
             optHomeStallLimit.Checked = True
         Else
-            Select Case BitSet(intLowByte).Substring(4, 2)
+            Select Case BitSet(bytLowByte).Substring(4, 2)
                 Case "00"
                     optHomeLimit.Checked = True
                 Case "01"
@@ -496,7 +488,7 @@ Partial Public Class fclsFormMain
         End If
 
         'Follow Sel
-        If BitSet(intLowByte).ToString.Substring(1, 1) = "1" Then
+        If BitSet(bytLowByte).Substring(1, 1) = "1" Then
             'following 10volt 
             With optFollow10v
                 ' PerformClick runs the button's Click handler, which setting Checked alone does
@@ -515,7 +507,7 @@ Partial Public Class fclsFormMain
         End If
 
         'Torque Sel
-        If BitSet(intLowByte).ToString.Substring(2, 1) = "1" Then
+        If BitSet(bytLowByte).Substring(2, 1) = "1" Then
             ' Inverted: a "1" here clears chkTorque.
             chkTorque.Checked = False
         Else
@@ -523,120 +515,120 @@ Partial Public Class fclsFormMain
         End If
 
         'Home Direction
-        If BitSet(intLowByte).ToString.Substring(3, 1) = "1" Then
+        If BitSet(bytLowByte).Substring(3, 1) = "1" Then
             optHomeExt.Checked = True
         Else
             optHomeRet.Checked = True
         End If
 
         'Duplex
-        If BitSet(intLowByte).ToString.Substring(6, 1) = "1" Then
+        If BitSet(bytLowByte).Substring(6, 1) = "1" Then
             mnuDuplex.Checked = True
         Else
             mnuDuplex.Checked = False
         End If
 
         'Analog Option
-        If BitSet(intLowByte).ToString.Substring(7, 1) = "1" Then
+        If BitSet(bytLowByte).Substring(7, 1) = "1" Then
             opt4maExt.Checked = True
         Else
             opt4maRet.Checked = True
         End If
 
         'Cutoff Low Trip -high
-        intHighByte = CInt(Asc(strHexData.Substring(42, 1)))
+        bytHighByte = Asc(strHexData.Substring(42, 1))
         'Cutoff Low Trip -low
-        intLowByte = CInt(Asc(strHexData.Substring(43, 1)))
-        hsbCutoffLT.Value = intHighByte * 256 + intLowByte
+        bytLowByte = Asc(strHexData.Substring(43, 1))
+        hsbCutoffLT.Value = bytHighByte * 256 + bytLowByte
 
         'Cutoff Up Trip -high
-        intHighByte = CInt(Asc(strHexData.Substring(44, 1)))
+        bytHighByte = Asc(strHexData.Substring(44, 1))
         'Cutoff Up Trip -low
-        intLowByte = CInt(Asc(strHexData.Substring(45, 1)))
-        hsbCutoffUT.Value = intHighByte * 256 + intLowByte
+        bytLowByte = Asc(strHexData.Substring(45, 1))
+        hsbCutoffUT.Value = bytHighByte * 256 + bytLowByte
 
         'Emergency Retract -high
-        intHighByte = CInt(Asc(strHexData.Substring(46, 1)))
+        bytHighByte = Asc(strHexData.Substring(46, 1))
         'Emergency Retract -low
-        intLowByte = CInt(Asc(strHexData.Substring(47, 1)))
+        bytLowByte = Asc(strHexData.Substring(47, 1))
         ' Must fall within the bar's current range. DefaultScreen sets its Minimum to 819, and
         ' ScaleFactor sets its Maximum to 4104 rotary or 32776 slide.
-        hsbPositionEmg.Value = intHighByte * 256 + intLowByte
+        hsbPositionEmg.Value = bytHighByte * 256 + bytLowByte
 
         'Power On Delay -high
-        intHighByte = CInt(Asc(strHexData.Substring(48, 1)))
+        bytHighByte = Asc(strHexData.Substring(48, 1))
         'Power On Delay -low
-        intLowByte = CInt(Asc(strHexData.Substring(49, 1)))
-        hsbPwrOnDelay.Value = intHighByte * 256 + intLowByte
+        bytLowByte = Asc(strHexData.Substring(49, 1))
+        hsbPwrOnDelay.Value = bytHighByte * 256 + bytLowByte
 
         'Fault Delay -high
-        intHighByte = CInt(Asc(strHexData.Substring(50, 1)))
+        bytHighByte = Asc(strHexData.Substring(50, 1))
         'Fault Delay -low
-        intLowByte = CInt(Asc(strHexData.Substring(51, 1)))
-        hsbFaultDelay.Value = intHighByte * 256 + intLowByte
+        bytLowByte = Asc(strHexData.Substring(51, 1))
+        hsbFaultDelay.Value = bytHighByte * 256 + bytLowByte
 
         'Follow Error Pos -high
-        intHighByte = CInt(Asc(strHexData.Substring(52, 1)))
+        bytHighByte = Asc(strHexData.Substring(52, 1))
         'Follow Error Pos -low
-        intLowByte = CInt(Asc(strHexData.Substring(53, 1)))
-        hsbFollowError.Value = intHighByte * 256 + intLowByte
+        bytLowByte = Asc(strHexData.Substring(53, 1))
+        hsbFollowError.Value = bytHighByte * 256 + bytLowByte
 
         'Loop and clear all teh checkboxes on Fault first
         FaultUncheck()
 
         'Checkboxes on Fault
         'First get the two bytes
-        intHighByte = CInt(Asc(strHexData.Substring(54, 1)))
-        intLowByte = CInt(Asc(strHexData.Substring(55, 1)))
+        bytHighByte = Asc(strHexData.Substring(54, 1))
+        bytLowByte = Asc(strHexData.Substring(55, 1))
 
         'Compare low byte fault second third fourth row
         'bit7-bit0
-        If BitSet(intLowByte).ToString.Substring(7, 1) = "1" Then
+        If BitSet(bytLowByte).Substring(7, 1) = "1" Then
             chkFltOutput13.Checked = True
         End If
 
-        If BitSet(intLowByte).ToString.Substring(6, 1) = "1" Then
+        If BitSet(bytLowByte).Substring(6, 1) = "1" Then
             chkFltOutput12.Checked = True
         End If
 
-        If BitSet(intLowByte).ToString.Substring(5, 1) = "1" Then
+        If BitSet(bytLowByte).Substring(5, 1) = "1" Then
             chkFltOutput11.Checked = True
         End If
 
-        If BitSet(intLowByte).ToString.Substring(3, 1) = "1" Then
+        If BitSet(bytLowByte).Substring(3, 1) = "1" Then
             chkFltOutput23.Checked = True
         End If
 
-        If BitSet(intLowByte).ToString.Substring(2, 1) = "1" Then
+        If BitSet(bytLowByte).Substring(2, 1) = "1" Then
             chkFltOutput22.Checked = True
         End If
 
-        If BitSet(intLowByte).ToString.Substring(1, 1) = "1" Then
+        If BitSet(bytLowByte).Substring(1, 1) = "1" Then
             chkFltOutput21.Checked = True
         End If
 
         'bit15-bit8
-        If BitSet(intHighByte).ToString.Substring(7, 1) = "1" Then
+        If BitSet(bytHighByte).Substring(7, 1) = "1" Then
             chkFltOutput33.Checked = True
         End If
 
-        If BitSet(intHighByte).ToString.Substring(6, 1) = "1" Then
+        If BitSet(bytHighByte).Substring(6, 1) = "1" Then
             chkFltOutput32.Checked = True
         End If
 
-        If BitSet(intHighByte).ToString.Substring(5, 1) = "1" Then
+        If BitSet(bytHighByte).Substring(5, 1) = "1" Then
             chkFltOutput31.Checked = True
         End If
 
-        If BitSet(intHighByte).ToString.Substring(3, 1) = "1" Then
+        If BitSet(bytHighByte).Substring(3, 1) = "1" Then
             chkFltOutput43.Checked = True
         End If
 
-        If BitSet(intHighByte).ToString.Substring(2, 1) = "1" Then
+        If BitSet(bytHighByte).Substring(2, 1) = "1" Then
             chkFltOutput42.Checked = True
         End If
 
-        If BitSet(intHighByte).ToString.Substring(1, 1) = "1" Then
+        If BitSet(bytHighByte).Substring(1, 1) = "1" Then
             chkFltOutput41.Checked = True
         End If
 
@@ -644,123 +636,122 @@ Partial Public Class fclsFormMain
         'Compare high byte fault sixth seventh and eigth row
         'bit23-bit16
         'First get the two bytes
-        strBits = Mid$(strHexData, 57, 2)
-        intHighByte = CInt(Asc(strHexData.Substring(56, 1)))
-        intLowByte = CInt(Asc(strHexData.Substring(57, 1)))
+        bytHighByte = Asc(strHexData.Substring(56, 1))
+        bytLowByte = Asc(strHexData.Substring(57, 1))
 
-        If BitSet(intLowByte).ToString.Substring(7, 1) = "1" Then
+        If BitSet(bytLowByte).Substring(7, 1) = "1" Then
             chkFltOutput53.Checked = True
         End If
 
-        If BitSet(intLowByte).ToString.Substring(6, 1) = "1" Then
+        If BitSet(bytLowByte).Substring(6, 1) = "1" Then
             chkFltOutput52.Checked = True
         End If
 
-        If BitSet(intLowByte).ToString.Substring(5, 1) = "1" Then
+        If BitSet(bytLowByte).Substring(5, 1) = "1" Then
             chkFltOutput51.Checked = True
         End If
 
-        If BitSet(intLowByte).ToString.Substring(3, 1) = "1" Then
+        If BitSet(bytLowByte).Substring(3, 1) = "1" Then
             chkFltOutput63.Checked = True
         End If
 
-        If BitSet(intLowByte).ToString.Substring(2, 1) = "1" Then
+        If BitSet(bytLowByte).Substring(2, 1) = "1" Then
             chkFltOutput62.Checked = True
         End If
 
-        If BitSet(intLowByte).ToString.Substring(1, 1) = "1" Then
+        If BitSet(bytLowByte).Substring(1, 1) = "1" Then
             chkFltOutput61.Checked = True
         End If
 
         'bit31-bit24
-        If BitSet(intHighByte).ToString.Substring(7, 1) = "1" Then
+        If BitSet(bytHighByte).Substring(7, 1) = "1" Then
             chkFltOutput73.Checked = True
         End If
 
-        If BitSet(intHighByte).ToString.Substring(6, 1) = "1" Then
+        If BitSet(bytHighByte).Substring(6, 1) = "1" Then
             chkFltOutput72.Checked = True
         End If
 
-        If BitSet(intHighByte).ToString.Substring(5, 1) = "1" Then
+        If BitSet(bytHighByte).Substring(5, 1) = "1" Then
             chkFltOutput71.Checked = True
         End If
 
-        If BitSet(intHighByte).ToString.Substring(3, 1) = "1" Then
+        If BitSet(bytHighByte).Substring(3, 1) = "1" Then
             chkFltOutput83.Checked = True
         End If
 
-        If BitSet(intHighByte).ToString.Substring(2, 1) = "1" Then
+        If BitSet(bytHighByte).Substring(2, 1) = "1" Then
             chkFltOutput82.Checked = True
         End If
 
-        If BitSet(intHighByte).ToString.Substring(1, 1) = "1" Then
+        If BitSet(bytHighByte).Substring(1, 1) = "1" Then
             chkFltOutput81.Checked = True
         End If
 
         'Service   -high
-        intHighByte = CInt(Asc(strHexData.Substring(58, 1)))
+        bytHighByte = Asc(strHexData.Substring(58, 1))
         'Service   -low
-        intLowByte = CInt(Asc(strHexData.Substring(59, 1)))
+        bytLowByte = Asc(strHexData.Substring(59, 1))
 
         'Value obtained is Encoder register and not analog register
         'position value. These are two kinds of values!
-        If intHighByte * 256 + intLowByte <> 0 Then _
-        hsbPositionSer.Value = intHighByte * 256 + intLowByte
+        If bytHighByte * 256 + bytLowByte <> 0 Then _
+        hsbPositionSer.Value = bytHighByte * 256 + bytLowByte
 
         'Acceleration -high
-        intHighByte = CInt(Asc(strHexData.Substring(60, 1)))
+        bytHighByte = Asc(strHexData.Substring(60, 1))
         'Acceleration -low
-        intLowByte = CInt(Asc(strHexData.Substring(61, 1)))
+        bytLowByte = Asc(strHexData.Substring(61, 1))
 
-        hsbAccel.Value = intHighByte * 256 + intLowByte
+        hsbAccel.Value = bytHighByte * 256 + bytLowByte
 
         'Stroke Length
         'Next is stroke whole value
-        intHighByte = CInt(Asc(strHexData.Substring(62, 1)))
-        intLowByte = CInt(Asc(strHexData.Substring(63, 1)))
+        bytHighByte = Asc(strHexData.Substring(62, 1))
+        bytLowByte = Asc(strHexData.Substring(63, 1))
 
         'First byte is the whole value
-        longPosWhole = intHighByte * 256 + intLowByte
+        lngPosWhole = bytHighByte * 256 + bytLowByte
 
         'Second 2 bytes is the fractional value
-        intHighByte = CInt(Asc(strHexData.Substring(64, 1)))
-        intLowByte = CInt(Asc(strHexData.Substring(65, 1)))
+        bytHighByte = Asc(strHexData.Substring(64, 1))
+        bytLowByte = Asc(strHexData.Substring(65, 1))
 
         ' Whole part plus thousandths: 6 and 500 give 6.5, shown as "06.500". A fractional field
         ' above 999 carries into the whole part.
-        sngStroke = longPosWhole + (intHighByte * 256 + intLowByte) / 1000
+        sngStroke = lngPosWhole + (bytHighByte * 256 + bytLowByte) / 1000
 
         txtStroke.Text = Format(sngStroke, "00.000")
 
         'Lead
-        intHighByte = CInt(Asc(strHexData.Substring(66, 1)))
-        intLowByte = CInt(Asc(strHexData.Substring(67, 1)))
+        bytHighByte = Asc(strHexData.Substring(66, 1))
+        bytLowByte = Asc(strHexData.Substring(67, 1))
 
         ' Thousandths: 200 gives "0.200".
-        sngLead = (intHighByte * 256 + intLowByte) / 1000
+        sngLead = (bytHighByte * 256 + bytLowByte) / 1000
 
         txtLead.Text = Format(sngLead, "0.000")
 
         'Motor poles
         '-high
         '-low*2
-        intHighByte = CInt(Asc(strHexData.Substring(68, 1)))          '-high
+        bytHighByte = Asc(strHexData.Substring(68, 1))          '-high
         ' Only the low byte counts, doubled: 3 gives 6 poles.
-        intLowByte = CInt(Asc(strHexData.Substring(69, 1))) * 2      '-low*2
+        bytLowByte = Asc(strHexData.Substring(69, 1)) * 2      '-low*2
 
-        nudMPoles.Value = CDec(intLowByte)
+        nudMPoles.Value = bytLowByte
 
         'Retract -high
-        intHighByte = CInt(Asc(strHexData.Substring(70, 1)))
+        bytHighByte = Asc(strHexData.Substring(70, 1))
         'Retract        -low
-        intLowByte = CInt(Asc(strHexData.Substring(71, 1)))
-        hsbPositionRet.Value = intHighByte * 256 + intLowByte
+        bytLowByte = Asc(strHexData.Substring(71, 1))
+        hsbPositionRet.Value = bytHighByte * 256 + bytLowByte
 
         'Extend -high
-        intHighByte = CInt(Asc(strHexData.Substring(72, 1)))
+        bytHighByte = Asc(strHexData.Substring(72, 1))
         'Extend -low
-        intLowByte = CInt(Asc(strHexData.Substring(73, 1)))
-        hsbPositionExt.Value = intHighByte * 256 + intLowByte
+        bytLowByte = Asc(strHexData.Substring(73, 1))
+        hsbPositionExt.Value = bytHighByte * 256 + bytLowByte
 
     End Sub
 
@@ -840,7 +831,7 @@ Partial Public Class fclsFormMain
             End With
 
             ' The ID is typed as hex, so "1F" sends character 31.
-            strMsg = Chr(CInt(Val("&H" & txtIDNumber.Text)))
+            strMsg = Chr(Val("&H" & txtIDNumber.Text))
 
             'Reassign capital M address 'cause it will become lower cased with cmd character
             If bytStartAddr = &H3E Then
@@ -863,7 +854,7 @@ Partial Public Class fclsFormMain
             If mnuRS232.Checked Then
                 ' On RS232 the sent frame, message plus 2 CRC characters, is counted as echo ahead
                 ' of the reply: 13 characters give 15. RS485 keeps the 0 set at the start.
-                gbytEcho = CByte(strMsg.Length + 2)
+                gbytEcho = strMsg.Length + 2
             End If
 
             ' strCRC starts empty and is filled here. It goes after the message so the check
@@ -889,7 +880,7 @@ Partial Public Class fclsFormMain
                 With srlPort
                     ' The receive event is raised only once the 8-byte reply plus any echo has
                     ' arrived, e.g. 8 + 15 = 23.
-                    .ReceivedBytesThreshold = CShort(8 + gbytEcho)
+                    .ReceivedBytesThreshold = 8 + gbytEcho
 
                     'Send the message
                     .Write(strOut)

@@ -13,7 +13,7 @@ Partial Public Class fclsFormMain
         'LVDT extension reading, step response testing of R420's only
         'Retract parameter required but need not be set in R420
         Dim blnContinue As Boolean = True, bytCount As Byte = 0, bytLVL As Byte, bytMSB As Byte, bytLSB As Byte, dblDelay As Double, strRxd As String = ""
-        Dim bytRegister As Byte, bytSize As Byte, intRemoteID As Integer, strCommand As String
+        Dim bytRegister As Byte, intRemoteID As Integer, strCommand As String
         Try
 
             If mnuAutoDetect.Checked Then
@@ -189,7 +189,7 @@ Partial Public Class fclsFormMain
         'Extend parameter need not be set in unit, retract parameter required
         Dim blnContinue As Boolean = True, bytCount As Byte = 0, bytLVL As Byte, bytMSB As Byte
         Dim bytLSB As Byte, dblDelay As Double, strRxd As String = ""
-        Dim bytRegister As Byte, bytSize As Byte, intRemoteID As Integer, strCommand As String
+        Dim bytRegister As Byte, intRemoteID As Integer, strCommand As String
         Try
 
             If mnuAutoDetect.Checked Then
@@ -331,7 +331,7 @@ Partial Public Class fclsFormMain
         'Position sensor reading, step response testing of R420 only
 
         Dim blnContinue As Boolean = True, bytCount As Byte = 0, bytMSB As Byte, bytLSB As Byte, strRxd As String = ""
-        Dim bytCmd As Byte, bytRegister As Byte, bytSize As Byte, strCommand As String
+        Dim bytCmd As Byte, bytRegister As Byte, strCommand As String
         Try
 
             If mnuAutoDetect.Checked Then
@@ -438,7 +438,7 @@ Partial Public Class fclsFormMain
 
         'Reading position command sent from controller or other device over RS232 if not programmed in v. R420.or Reading the target position on either unit
         Dim blnContinue As Boolean = True, bytLVL As Byte, bytMSB As Byte, bytLSB As Byte, strRxd As String = "", intVal As Integer
-        Dim bytRegister As Byte, bytSize As Byte, strCommand As String
+        Dim bytRegister As Byte, strCommand As String
 
         Try
 
@@ -547,9 +547,9 @@ Partial Public Class fclsFormMain
     Private Sub btnSend_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSend.Click
 
         Dim blnContinue As Boolean = True, strCmmd As String = "", strBuffer As String
-        Dim bytRegister As Byte, bytLength As Byte, bytUnibyte As Byte, intLength As Integer, intOption As Integer
-        Dim bytOption As Byte, intCount As Integer, strResistence As String, strCommand As String
-        Dim intRemoteID As Integer, dblDelay As Double, blnSampled As Boolean
+        Dim bytRegister As Byte, bytLowDigit As Byte, bytUnibyte As Byte
+        Dim bytOption As Byte, intCount As Integer, strCharID As String, strCommand As String
+        Dim intRemoteID As Integer, dblDelay As Double
 
         Try
 
@@ -681,12 +681,12 @@ Partial Public Class fclsFormMain
                             Case 22, 23, 24
                                 ' Adding 48 turns the values 0 to 9 into the ASCII digits "0" to
                                 ' "9".
-                                bytLength = Asc(gstrPar(intCount).Substring(3, 1)) + 48
+                                bytLowDigit = Asc(gstrPar(intCount).Substring(3, 1)) + 48
                                 bytUnibyte += 48
-                                gstrPar(intCount) = strBuffer + Chr(bytUnibyte) + Chr(bytLength)
+                                gstrPar(intCount) = strBuffer + Chr(bytUnibyte) + Chr(bytLowDigit)
                             Case 25 To 29
-                                strResistence = gstrPar(intCount).Substring(3, 1)
-                                gstrPar(intCount) = strBuffer + Chr(bytUnibyte) + strResistence
+                                strCharID = gstrPar(intCount).Substring(3, 1)
+                                gstrPar(intCount) = strBuffer + Chr(bytUnibyte) + strCharID
                         End Select
                     Next
 
@@ -770,9 +770,9 @@ Partial Public Class fclsFormMain
 
         'Download ID number taken from the inserted text box located at the top of the set-up wizard
 
-        Dim blnContinue As Boolean = True, strIDConsts As String, strIDVars As String, strCommand As String = ""
-        Dim bytRegister As Byte, bytLength As Byte, dblDelay As Double, strRxd As String
-        Dim bytOption As Byte, bytCount As Byte
+        Dim blnContinue As Boolean = True, strIDText As String, strIDChar As String, strCommand As String = ""
+        Dim bytRegister As Byte, dblDelay As Double
+        Dim bytOption As Byte
 
         Dim strCmmd As String
 
@@ -812,9 +812,9 @@ Partial Public Class fclsFormMain
                 ScaleFactor()
             End If
 
-            strIDConsts = txtIDNumber.Text
+            strIDText = txtIDNumber.Text
             ' The typed hex ID is sent as one raw byte; for example, "1F" becomes Chr(31).
-            strIDVars = Chr(Val("&H" + txtIDNumber.Text))
+            strIDChar = Chr(Val("&H" + txtIDNumber.Text))
 
             gstrRxd = ""
             gblnReceived = False
@@ -833,7 +833,7 @@ Partial Public Class fclsFormMain
                     gblnVersionS = True
 
                     ' For the S protocol the payload is a zero byte followed by the raw ID byte.
-                    strCommand = Chr(&H0) + strIDVars
+                    strCommand = Chr(&H0) + strIDChar
 
                     OmniSend(bytRegister, bytOption, strCommand)
 
@@ -849,7 +849,7 @@ Partial Public Class fclsFormMain
 
                     ' This frame goes to the fixed address &H99 rather than the ID-derived one;
                     ' the prompt at the top asks for one connected unit only.
-                    strCmmd = Chr(&H99) + "ID" + strIDVars + Chr(13)
+                    strCmmd = Chr(&H99) + "ID" + strIDChar + Chr(13)
 
                     srlPort.Write(strCmmd)
 
@@ -890,11 +890,11 @@ Partial Public Class fclsFormMain
 
                     ' On a mismatch the text box is restored to the typed ID and the status panel
                     ' is left unchanged.
-                    If strCommand <> strIDConsts Then       'Case of possible error due to RS232 internal errors (locally cross the sensor output leads)
+                    If strCommand <> strIDText Then       'Case of possible error due to RS232 internal errors (locally cross the sensor output leads)
                         MessageBox.Show("Verify error.", "Download failure", MessageBoxButtons.OK, MessageBoxIcon.Information)
                         If srlPort.IsOpen Then srlPort.Close()
                         With txtIDNumber
-                            .Text = strIDConsts
+                            .Text = strIDText
                             .BackColor = Color.White
                             .ForeColor = Color.Black
                         End With
@@ -907,14 +907,14 @@ Partial Public Class fclsFormMain
             If srlPort.IsOpen Then srlPort.Close()
 
             With txtIDNumber
-                .Text = strIDConsts
+                .Text = strIDText
                 .BackColor = Color.White
                 .ForeColor = Color.Black
             End With
 
             ' The status panel shows the new ID only on the success path. For the S protocol that
             ' path has no read-back.
-            sbpPanel2.Text = "  Current Unit ID# " + strIDConsts + "  "
+            sbpPanel2.Text = "  Current Unit ID# " + strIDText + "  "
             lblMainStatus.Text = " Download complete."
 
         Catch exErr As Exception

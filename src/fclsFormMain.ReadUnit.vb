@@ -65,11 +65,11 @@ Partial Public Class fclsFormMain
         End Select
 
         'Offset
-        iTemp = CInt(Val(gstrPar(8).Substring(2, 3)))
+        iTemp = Val(gstrPar(8).Substring(2, 3))
         hsbOffset.Value = iTemp
 
         'dead band
-        iTemp = CInt(Val(gstrPar(9).Substring(2, 2)))
+        iTemp = Val(gstrPar(9).Substring(2, 2))
         hsbDeadband.Value = iTemp
 
         'movement speed
@@ -274,7 +274,6 @@ Partial Public Class fclsFormMain
 
         Dim blnTemp As Boolean = True
         Dim strTemp As String = ""
-        Dim bytHigh, bytLow As Byte
         Dim iTemp, i As Integer
         Dim strSend As String
 
@@ -327,10 +326,8 @@ Partial Public Class fclsFormMain
             gblnReceived = False
             Select Case gstrVersion
                 Case "S"
-                    bytLow = 0
-                    bytHigh = 37
                     gblnVersionS = True
-                    OmniRead(bytLow, bytHigh, strTemp)
+                    OmniRead(0, 37, strTemp)
                     If strTemp = "" Then Exit Sub
                     gblnNeeded = False
                     DataUpload(strTemp)
@@ -427,7 +424,6 @@ Partial Public Class fclsFormMain
         Dim strTemp As String = ""
         Dim strIDTemp As String = ""
         Dim strVersion As String = ""
-        Dim bytTemp, bytTemp2 As Byte
         Dim strSend As String
 
         Try
@@ -476,10 +472,8 @@ Partial Public Class fclsFormMain
             Select Case gstrVersion
                 Case "S"
                     'read data
-                    bytTemp2 = 62
-                    bytTemp = 2
                     gblnVersionS = True
-                    OmniRead(bytTemp2, bytTemp, strTemp)
+                    OmniRead(62, 2, strTemp)
                     If strTemp = "" Then GoTo IDDisplay
                     ' The Revision S path sets this flag by hand so the check after IDDisplay
                     ' passes. An empty reply jumps past it.
@@ -557,7 +551,7 @@ IDDisplay:
             End If
 
             'in case the id is < 16 pad the left with a zero
-            strIDTemp = strIDTemp.PadLeft(2, CChar("0"))
+            strIDTemp = strIDTemp.PadLeft(2, "0"c)
             'set id no in main display
             With txtIDNumber
                 .Text = strIDTemp
@@ -588,8 +582,6 @@ IDDisplay:
         Dim bytHigh, bytLow As Byte
 
         Dim strTemp As String = ""
-        Dim bytTemp As Byte
-        Dim bytTemp2 As Byte
         Dim strSend As String
         Try
 
@@ -632,10 +624,8 @@ IDDisplay:
             Select Case gstrVersion
                 Case "S"
                     'Signetics
-                    bytTemp2 = &H24
-                    bytTemp = 1
                     gblnVersionS = True
-                    OmniRead(bytTemp2, bytTemp, strTemp)
+                    OmniRead(&H24, 1, strTemp)
 
                 Case "R"
                     'set values declared in subprocess
