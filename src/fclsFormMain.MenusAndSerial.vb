@@ -307,7 +307,7 @@ Partial Public Class fclsFormMain
 		Close()
 	End Sub
 
-	Private Sub mnuDuplex_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuDuplex.Click, mnuAutoDetect.Click, mnuIDPrompt.Click
+	Private Sub mnuCheckItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuDuplex.Click, mnuAutoDetect.Click, mnuIDPrompt.Click
 		With CType(sender, ToolStripMenuItem)
 			.Checked = Not .Checked
 		End With

@@ -9,23 +9,21 @@ Imports Microsoft.VisualBasic.Interaction
 Partial Public Class fclsFormMain
     Inherits System.Windows.Forms.Form
     Private Sub btnMonStart_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles btnMonStart.Click
-        Dim blnPos As Boolean
+        Dim blnNegative As Boolean
         Dim bytLoop As Byte
-        Dim bytIndex As Byte
-        Dim bytByteCount As Byte
-        Dim dblLoop As Double
+        Dim bytSampleCount As Byte
+        Dim dblValue As Double
         Dim intLiteCount As Integer
         Dim intByte(2) As Integer
-        Dim intTemp As Integer
+        Dim intReplyLength As Integer
         Dim dblEndTime As Double
 
         Dim intIDNum As Integer
 
-        bytIndex = 12
-        bytByteCount = 0
+        bytSampleCount = 0
         ' Expected reply length for 422 is 29 bytes: 3 for ID, function code and byte count, plus
         ' 24 for 12 registers of 2 bytes, plus 2 for the CRC.
-        intTemp = 29
+        intReplyLength = 29
 
         ' The ID box is read as hex: "1A" gives 26, sent as the first byte of each request. An
         ' empty box gives 0.
@@ -43,7 +41,7 @@ Partial Public Class fclsFormMain
             If mnuRS232.Checked = True Then
                 ' 29 reply bytes plus 8 echoed ones gives 37. gbytEcho is the count skipped before
                 ' the reply is cut out below.
-                intTemp = 37
+                intReplyLength = 37
                 gbytEcho = 8
             End If
 
@@ -79,8 +77,8 @@ Partial Public Class fclsFormMain
             End If
             Dim strBytes As String = ""
             Dim strBuff As String = ""
-            Dim strtoHex As String
-            Dim reqVal(12) As String
+            Dim strToHex As String
+            Dim strLastVal(12) As String
             Dim strPosVal As String
             While True
                 With srlPort
@@ -92,15 +90,15 @@ Partial Public Class fclsFormMain
                 srlPort.Write(strMonCmd)
                 ' The reply window is 0.1 s, measured with the seconds-since-midnight Timer.
                 dblEndTime = DateAndTime.Timer + 0.1
-                ' Busy-waits until exactly intTemp bytes are buffered or the window passes. The
-                ' test is equality, so a reply longer than intTemp waits out the full window. The
+                ' Busy-waits until exactly intReplyLength bytes are buffered or the window passes. The
+                ' test is equality, so a reply longer than intReplyLength waits out the full window. The
                 ' UI handles no messages during the wait.
                 Do
-                Loop Until srlPort.BytesToRead = intTemp Or DateAndTime.Timer > dblEndTime Or DateAndTime.Timer < dblEndTime - 1
+                Loop Until srlPort.BytesToRead = intReplyLength Or DateAndTime.Timer > dblEndTime Or DateAndTime.Timer < dblEndTime - 1
                 strBuff = srlPort.ReadExisting
                 ' A short or empty reply ends monitoring through the stop path below instead of
                 ' being decoded.
-                If strBuff = "" Or strBuff.Length < intTemp Then
+                If strBuff = "" Or strBuff.Length < intReplyLength Then
                     MessageBox.Show("Insufficient data received", "Read Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     gblnStopped = True
                 End If
@@ -123,9 +121,9 @@ Partial Public Class fclsFormMain
                     ' least gbytEcho + 29 characters.
                     strBuff = strBuff.Substring(gbytEcho, 29)
                     For bytLoop = 0 To 28
-                        strtoHex = Hex(Asc(strBuff.Substring(bytLoop, 1)))
-                        strtoHex = strtoHex.PadLeft(2, "0")
-                        strBytes = strBytes & strtoHex
+                        strToHex = Hex(Asc(strBuff.Substring(bytLoop, 1)))
+                        strToHex = strToHex.PadLeft(2, "0")
+                        strBytes = strBytes & strToHex
                     Next
                     ' Each reply byte became two hex characters, 58 in all. Characters 0-1 are the
                     ' ID, 2-3 the function code, 4-5 the byte count, 6-53 the data and 54-57 the
@@ -152,91 +150,91 @@ Partial Public Class fclsFormMain
                     Dim strVal As String
                     ' These are the 24 data bytes after the 3 header bytes. Each field below takes
                     ' 2 characters, high byte first, and is decoded only when it differs from the
-                    ' copy kept in reqVal. reqVal entries start as Nothing, which never equals a
-                    ' 2-character string, so every field is shown on the first reply. reqVal(0) is
+                    ' copy kept in strLastVal. strLastVal entries start as Nothing, which never equals a
+                    ' 2-character string, so every field is shown on the first reply. strLastVal(0) is
                     ' not used.
                     strPosVal = strBuff.Substring(3, 24)
                     strVal = strPosVal.Substring(0, 2)
 
                     'LVDT
-                    If strVal <> reqVal(1) Then
+                    If strVal <> strLastVal(1) Then
                         ' 0.1221 is about 500/4095, so full 12-bit scale reads 5.00. For example,
                         ' raw 2048 gives 250, shown as "2.50". The point is placed after the first
                         ' digit.
                         intByte(1) = Asc(strVal.Substring(0, 1))
                         intByte(0) = Asc(strVal.Substring(1, 1))
-                        dblLoop = intByte(1) * 256 + intByte(0)
-                        dblLoop = Int(dblLoop * 0.1221)
-                        strBytes = dblLoop
+                        dblValue = intByte(1) * 256 + intByte(0)
+                        dblValue = Int(dblValue * 0.1221)
+                        strBytes = dblValue
                         strBytes = strBytes.PadLeft(3, "0")
                         strBytes = strBytes.Substring(0, 1) & "." & strBytes.Substring(1, 2)
                         lblLVDTPos.Text = strBytes
-                        reqVal(1) = strVal
+                        strLastVal(1) = strVal
                     End If
 
                     strVal = strPosVal.Substring(2, 2)
 
                     'zero-os
-                    If strVal <> reqVal(2) Then
+                    If strVal <> strLastVal(2) Then
                         ' Offset around mid-scale: raw 2048 shows 0 and raw 2000 shows -48.
                         intByte(1) = Asc(strVal.Substring(0, 1))
                         intByte(0) = Asc(strVal.Substring(1, 1))
-                        dblLoop = intByte(1) * 256 + intByte(0)
-                        dblLoop = dblLoop - 2048
-                        strBytes = dblLoop
+                        dblValue = intByte(1) * 256 + intByte(0)
+                        dblValue = dblValue - 2048
+                        strBytes = dblValue
                         lblZeroOS.Text = strBytes
-                        reqVal(2) = strVal
+                        strLastVal(2) = strVal
                     End If
 
                     strVal = strPosVal.Substring(4, 2)
 
                     'command pos
-                    If strVal <> reqVal(3) Then
+                    If strVal <> strLastVal(3) Then
                         ' And binds tighter than Or, so the half scale applies to model 8v always
                         ' and to 15v only when optFollow10v is checked. 0.2442 and 0.4884 are
                         ' about 1000/4095 and 2000/4095.
                         intByte(1) = Asc(strVal.Substring(0, 1))
                         intByte(0) = Asc(strVal.Substring(1, 1))
                         If gstrModel = "8v" Or gstrModel = "15v" And optFollow10v.Checked = True Then
-                            dblLoop = Int((intByte(1) * 256 + intByte(0)) * 0.2442)
+                            dblValue = Int((intByte(1) * 256 + intByte(0)) * 0.2442)
                         Else
-                            dblLoop = Int((intByte(1) * 256 + intByte(0)) * 0.4884)
+                            dblValue = Int((intByte(1) * 256 + intByte(0)) * 0.4884)
                         End If
-                        blnPos = False
+                        blnNegative = False
                         'subtract zero value
                         If optFollow10v.Checked = True AndAlso (Not gstrModel = "8v" And Not gstrModel = "15v") Then
                             ' Shifts the 0..2000 range so that 1000 reads zero. The magnitude is
-                            ' shown and blnPos marks a negative reading for the "-" prefix. For
+                            ' shown and blnNegative marks a negative reading for the "-" prefix. For
                             ' example, raw 4095 gives 2000, then 1000, shown as "10.00".
-                            dblLoop = dblLoop - 1000
-                            If dblLoop < 0 Then
-                                blnPos = True
+                            dblValue = dblValue - 1000
+                            If dblValue < 0 Then
+                                blnNegative = True
                             End If
-                            dblLoop = System.Math.Abs(dblLoop)
+                            dblValue = System.Math.Abs(dblValue)
                         End If
-                        strBytes = dblLoop
+                        strBytes = dblValue
                         strBytes = strBytes.PadLeft(4, "0")
                         strBytes = strBytes.Substring(0, 2) & "." & strBytes.Substring(2, 2)
-                        If blnPos = True Then strBytes = "-" & strBytes
+                        If blnNegative = True Then strBytes = "-" & strBytes
                         lblCommandPos.Text = strBytes
-                        reqVal(3) = strVal
+                        strLastVal(3) = strVal
                     End If
 
                     strVal = strPosVal.Substring(6, 2)
 
                     'temperature
-                    If strVal <> reqVal(4) Then
+                    If strVal <> strLastVal(4) Then
 
                         ' Only readings whose raw value changed are added, so the shown value is
                         ' the mean of ten changes, not ten polls. A steady reading leaves the
-                        ' label as it is. sngTemperature and bytByteCount carry over between
+                        ' label as it is. sngTemperature and bytSampleCount carry over between
                         ' polls.
                         intByte(1) = Asc(strVal.Substring(0, 1))
                         intByte(0) = Asc(strVal.Substring(1, 1))
-                        dblLoop = intByte(1) * 256 + intByte(0)
-                        sngTemperature = sngTemperature + dblLoop
-                        bytByteCount = bytByteCount + 1
-                        If bytByteCount = 10 Then
+                        dblValue = intByte(1) * 256 + intByte(0)
+                        sngTemperature = sngTemperature + dblValue
+                        bytSampleCount = bytSampleCount + 1
+                        If bytSampleCount = 10 Then
                             sngTemperature = Int(sngTemperature / 10)
                             ' The value is in tenths of a degree, so 32 degrees F is 320 tenths.
                             ' For example, a mean of 253 (25.3) gives Int(455.4) + 320 = 775,
@@ -248,103 +246,103 @@ Partial Public Class fclsFormMain
                             strBytes = strBytes.Substring(0, strBytes.Length - 1) & "." & strBytes.Substring(strBytes.Length - 1, 1)
                             lblTemperature.Text = strBytes
                             sngTemperature = 0
-                            bytByteCount = 0
+                            bytSampleCount = 0
                         End If
-                        reqVal(4) = strVal
+                        strLastVal(4) = strVal
                     End If
 
                     strVal = strPosVal.Substring(8, 2)
 
                     'current mon
-                    If strVal <> reqVal(5) Then
+                    If strVal <> strLastVal(5) Then
                         intByte(1) = Asc(strVal.Substring(0, 1))
                         intByte(0) = Asc(strVal.Substring(1, 1))
                         ' 0.01465 is about 60/4095, so raw 0..4095 spans about -30..+30 before the
                         ' model factor. For example, raw 3072 gives 15.00, and model 20 multiplies
                         ' by 1.333 to give "20.00". Other models keep the unscaled value.
-                        dblLoop = (intByte(1) * 256 + intByte(0)) * 0.01465
-                        dblLoop = dblLoop - 30
-                        ' Here blnPos marks a negative reading. It adds the "-" and routes the
+                        dblValue = (intByte(1) * 256 + intByte(0)) * 0.01465
+                        dblValue = dblValue - 30
+                        ' Here blnNegative marks a negative reading. It adds the "-" and routes the
                         ' value to the minus peak.
-                        blnPos = False
-                        If dblLoop < 0 Then blnPos = True
-                        dblLoop = System.Math.Abs(dblLoop)
+                        blnNegative = False
+                        If dblValue < 0 Then blnNegative = True
+                        dblValue = System.Math.Abs(dblValue)
                         If gstrModel = "8" Or gstrModel = "8v" Then
-                            dblLoop = dblLoop * 0.533
+                            dblValue = dblValue * 0.533
                         ElseIf gstrModel = "20" Then
-                            dblLoop = dblLoop * 1.333
+                            dblValue = dblValue * 1.333
                         ElseIf gstrModel = "35" Then
-                            dblLoop = dblLoop * 2.333
+                            dblValue = dblValue * 2.333
                         End If
-                        dblLoop = Int(dblLoop * 100)
-                        strBytes = dblLoop
+                        dblValue = Int(dblValue * 100)
+                        strBytes = dblValue
                         strBytes = strBytes.PadLeft(4, "0")
                         strBytes = strBytes.Substring(0, 2) & "." & strBytes.Substring(2, 2)
-                        If blnPos = True Then strBytes = "-" & strBytes
+                        If blnNegative = True Then strBytes = "-" & strBytes
                         lblCurrentMon.Text = strBytes
                         ' Peaks are compared as numbers through Val. The minus peak keeps the most
                         ' negative value and the plus peak the largest. The peaks live only in the
                         ' label text, which is read back for each comparison.
-                        If blnPos = True Then
+                        If blnNegative = True Then
                             strPeakMinus = lblPeakMinus.Text
                             If Val(strBytes) < Val(strPeakMinus) Then lblPeakMinus.Text = strBytes
                         Else
                             strPeakPlus = lblPeakPlus.Text
                             If Val(strBytes) > Val(strPeakPlus) Then lblPeakPlus.Text = strBytes
                         End If
-                        reqVal(5) = strVal
+                        strLastVal(5) = strVal
                     End If
 
                     strVal = strPosVal.Substring(10, 2)
 
 
                     'feedback-out
-                    If strVal <> reqVal(6) Then
+                    If strVal <> strLastVal(6) Then
                         intByte(1) = Asc(strVal.Substring(0, 1))
                         intByte(0) = Asc(strVal.Substring(1, 1))
                         ' Uses the same 2000/4095 scale as command position: raw 2048 gives 1000,
                         ' shown as "10.00".
-                        dblLoop = Int((intByte(1) * 256 + intByte(0)) * 0.4884)
-                        strBytes = dblLoop
+                        dblValue = Int((intByte(1) * 256 + intByte(0)) * 0.4884)
+                        strBytes = dblValue
                         strBytes = strBytes.PadLeft(4, "0")
                         strBytes = strBytes.Substring(0, 2) & "." & strBytes.Substring(2, 2)
                         lblFeedbackOut.Text = strBytes
-                        reqVal(6) = strVal
+                        strLastVal(6) = strVal
                     End If
 
                     strVal = strPosVal.Substring(12, 2)
 
                     'actual pos
-                    If strVal <> reqVal(7) Then
+                    If strVal <> strLastVal(7) Then
                         ' This is a signed 16-bit value. When the high byte is 128 or more, the
                         ' magnitude is 65536 - raw: 0xFF38 (65336) gives 200 with sign "-".
                         intByte(1) = Asc(strVal.Substring(0, 1))
                         intByte(0) = Asc(strVal.Substring(1, 1))
-                        dblLoop = intByte(1) * 256 + intByte(0)
+                        dblValue = intByte(1) * 256 + intByte(0)
                         Dim strSign As String
                         strSign = "+"
                         'turn hex to int
                         If intByte(1) >= 128 Then
-                            dblLoop = 65536 - dblLoop
+                            dblValue = 65536 - dblValue
                             strSign = "-"
                         End If
                         ' sngStroke holds counts per thousandth of stroke (4095 / stroke * 0.001),
                         ' so the result is in thousandths. For example, stroke 4 gives 1.02375,
                         ' and raw 4095 gives about 4000, shown as "+04.000", the full stroke. A
                         ' stroke of 0 makes sngStroke Infinity, and this then shows zero.
-                        dblLoop = Int(dblLoop / sngStroke)
-                        strBytes = dblLoop
+                        dblValue = Int(dblValue / sngStroke)
+                        strBytes = dblValue
                         strBytes = strBytes.PadLeft(5, "0")
                         strBytes = strSign & strBytes.Substring(0, 2) & "." & strBytes.Substring(2, 3)
                         lblActualPos.Text = strBytes
-                        reqVal(7) = strVal
+                        strLastVal(7) = strVal
                     End If
 
                     'status parameters
                     strVal = strPosVal.Substring(14, 2)
 
                     'Status word
-                    If strVal <> reqVal(8) Then
+                    If strVal <> strLastVal(8) Then
 
                         ' Every flag label is reset to white before the set bits are coloured, so
                         ' a cleared bit stops showing. Refresh runs for every label so that the
@@ -437,13 +435,13 @@ Partial Public Class fclsFormMain
                                     lblFault15.Refresh()
                             End Select
                         Next
-                        reqVal(8) = strVal
+                        strLastVal(8) = strVal
                     End If
 
                     strVal = strPosVal.Substring(16, 2)
 
                     'inputs
-                    If strVal <> reqVal(9) Then
+                    If strVal <> strLastVal(9) Then
                         ' Same mapping as the status word: character 7 of the low byte's BitSet
                         ' result lights lblInput0, and character 0 of the high byte's lights
                         ' lblInput15.
@@ -531,13 +529,13 @@ Partial Public Class fclsFormMain
                                     lblInput15.Refresh()
                             End Select
                         Next
-                        reqVal(9) = strVal
+                        strLastVal(9) = strVal
                     End If
 
                     strVal = strPosVal.Substring(18, 2)
 
                     'outputs
-                    If strVal <> reqVal(10) Then
+                    If strVal <> strLastVal(10) Then
 
                         ' Same bit-to-label mapping again, in cyan, for the outputs.
                         intByte(1) = Asc(strVal.Substring(0, 1))
@@ -623,32 +621,32 @@ Partial Public Class fclsFormMain
                                     lblOutput15.Refresh()
                             End Select
                         Next
-                        reqVal(10) = strVal
+                        strLastVal(10) = strVal
                     End If
 
                     strVal = strPosVal.Substring(20, 2)
 
                     'Read Errors
-                    If strVal <> reqVal(11) Then
+                    If strVal <> strLastVal(11) Then
                         ' Only the first (high) byte of this register is shown, as a plain number
                         ' 0..255. The second byte is ignored.
                         strBytes = Asc(strVal.Substring(0, 1))
                         lblReadError.Text = strBytes
-                        reqVal(11) = strVal
+                        strLastVal(11) = strVal
                     End If
 
                     strVal = strPosVal.Substring(22, 2)
 
                     'Abs Pos
-                    If strVal <> reqVal(12) Then
+                    If strVal <> strLastVal(12) Then
                         ' Shown as unsigned raw counts 0..65535, with no sign handling, unlike
                         ' actual position.
                         intByte(1) = Asc(strVal.Substring(0, 1))
                         intByte(0) = Asc(strVal.Substring(1, 1))
-                        dblLoop = intByte(1) * 256 + intByte(0)
-                        strBytes = dblLoop
+                        dblValue = intByte(1) * 256 + intByte(0)
+                        strBytes = dblValue
                         lblAbsPos.Text = strBytes
-                        reqVal(12) = strVal
+                        strLastVal(12) = strVal
                     End If
 
                 End If

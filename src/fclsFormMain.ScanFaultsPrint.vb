@@ -17,11 +17,11 @@ Partial Public Class fclsFormMain
     Private Sub btnScanStart_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnScanStart.Click
         'Scans for drives and adds their Ids to Id listbox
         Dim bytAddress As Byte
-        Dim intChar As Integer
-        Dim intFound As Integer
+        Dim intNumFound As Integer
+        Dim intTries As Integer
         Dim strID As String
-        Dim bytFirst As Byte
-        Dim bytSecond As Byte
+        Dim bytRegisters As Byte
+        Dim bytStartAddr As Byte
         Dim strSend As String
         Dim strIDHex As String = ""
         Try
@@ -77,8 +77,8 @@ Partial Public Class fclsFormMain
 
             Select Case gstrVersion
                 Case "S"
-                    bytSecond = &H3F 'Model number, unit Id
-                    bytFirst = 1
+                    bytStartAddr = &H3F 'Model number, unit Id
+                    bytRegisters = 1
                     ' With gblnVersionS True, DataReceived checks the CRC on every reply during
                     ' the scan.
                     gblnVersionS = True
@@ -95,15 +95,15 @@ Partial Public Class fclsFormMain
                             .Refresh()
                         End With
 
-                        OmniRead(bytSecond, bytFirst, strIDHex)
+                        OmniRead(bytStartAddr, bytRegisters, strIDHex)
 
                         ' A non-empty reply marks the current address as present.
                         If strIDHex <> "" Then
                             strID = Hex(bytAddress)
                             strID = strID.PadLeft(2, "0"c)
                             lstDriveID.Items.Add(strID)
-                            intChar = intChar + 1
-                            lblNumFound.Text = intChar.ToString
+                            intNumFound = intNumFound + 1
+                            lblNumFound.Text = intNumFound.ToString
                         End If
 
                         ' This lets a click on the Stop button run during the loop so gblnStopped
@@ -127,7 +127,7 @@ Partial Public Class fclsFormMain
                             .Refresh()
                         End With
 
-                        ' Each address is polled at most twice. intFound counts the attempts and
+                        ' Each address is polled at most twice. intTries counts the attempts and
                         ' is cleared on a reply, so a drive that answers on the first try ends the
                         ' loop at once.
                         Do
@@ -142,19 +142,19 @@ Partial Public Class fclsFormMain
                             ' The first character is the address plus &H90, followed by "RV" and a
                             ' carriage return. For example, address 5 is sent as Chr(&H95) & "RV"
                             ' & vbCr, which is 4 characters.
-                            strSend = CStr(Chr(bytAddress + &H90)) & "RV" & vbCr
+                            strSend = Chr(bytAddress + &H90) & "RV" & vbCr
                             UniRead(gblnReceived, strIDHex, strSend)
 
                             If gblnReceived = True Then
                                 lstDriveID.Items.Add(strID)
-                                intChar = intChar + 1
-                                lblNumFound.Text = intChar.ToString
-                                intFound = 0
+                                intNumFound = intNumFound + 1
+                                lblNumFound.Text = intNumFound.ToString
+                                intTries = 0
                                 gstrRxd = ""
                             End If
-                            intFound = intFound + 1
-                        Loop Until gblnReceived = True Or intFound >= 2
-                        intFound = 0
+                            intTries = intTries + 1
+                        Loop Until gblnReceived = True Or intTries >= 2
+                        intTries = 0
 
                         Application.DoEvents()
                         If gblnStopped Then Exit For
@@ -220,48 +220,48 @@ Partial Public Class fclsFormMain
 
         ' Upper case keeps hex letters uniform in the stored ID.
         txtIDNumber.Text = txtIDNumber.Text.ToUpper
-        Dim str As String = txtIDNumber.Text
+        Dim strID As String = txtIDNumber.Text
 
         ' An empty entry falls back to gstrTemp before any range check.
-        If str = "" Then
-            str = gstrTemp
+        If strID = "" Then
+            strID = gstrTemp
             txtIDNumber.Text = gstrTemp
             txtIDNumber.BackColor = Color.White
         End If
 
         ' Single digits are padded, so "5" becomes "05".
-        str = str.PadLeft(2, "0"c)
+        strID = strID.PadLeft(2, "0"c)
 
         Select Case strVersion
             Case "S"
                 ' The ID is compared as hex, but the exception tests "99" as decimal. So "99" is
                 ' accepted even though &H99 is 153.
-                If Val("&H" & str) > 50R And Val(str) <> 99R Then
+                If Val("&H" & strID) > 50 And Val(strID) <> 99 Then
                     MessageBox.Show("ID number cannot exceed 32h.", "ID number", MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
-                    str = gstrTemp
+                    strID = gstrTemp
                     txtIDNumber.Text = gstrTemp
                     txtIDNumber.BackColor = Color.White
                     Exit Sub
                 End If
             Case "R"
-                If Val("&H" & str) > 15R Then
+                If Val("&H" & strID) > 15 Then
                     MessageBox.Show("ID number cannot exceed 0Fh.", "ID number", MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
-                    str = gstrTemp
+                    strID = gstrTemp
                     txtIDNumber.Text = gstrTemp
                     txtIDNumber.BackColor = Color.White
                     Exit Sub
 
-                ElseIf Val("&H" & str) = 13R Then
+                ElseIf Val("&H" & strID) = 13 Then
                     MessageBox.Show("0D is reserved, select another number.", "ID number", MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
-                    str = gstrTemp
+                    strID = gstrTemp
                     txtIDNumber.Text = gstrTemp
                     txtIDNumber.BackColor = Color.White
                     Exit Sub
                 End If
         End Select
 
-        txtIDNumber.Text = str
-        StatusBar1.Panels(2).Text = "Current ID number:" & str
+        txtIDNumber.Text = strID
+        StatusBar1.Panels(2).Text = "Current ID number:" & strID
     End Sub
 
     'Faults
@@ -283,8 +283,8 @@ Partial Public Class fclsFormMain
         End If
 
         'Reads and displays fault occurances
-        Dim bytSecond As Byte = 48 'Faults
-        Dim bytFirst As Byte = 13
+        Dim bytStartAddr As Byte = 48 'Faults
+        Dim bytRegisters As Byte = 13
         Dim bytByteB As Byte
         Dim bytByteC As Byte
         Dim bytByteD As Byte
@@ -294,7 +294,7 @@ Partial Public Class fclsFormMain
         Dim strDayOfWk As String
         Dim strHour As String
         Dim strMinute As String
-        Dim strOcDate As String = ""
+        Dim strMonth As String = ""
         strDayOfWk = ""
         Try
             If mnuIDPrompt.Checked = True Then
@@ -302,7 +302,7 @@ Partial Public Class fclsFormMain
             End If
 
             gblnVersionS = True
-            OmniRead(bytSecond, bytFirst, strReadBuffer)
+            OmniRead(bytStartAddr, bytRegisters, strReadBuffer)
 
             ' The reply layout is as follows. Character 0 is the weekday, with 0 as Sunday.
             ' Character 1 is the day of the month, 3 is the month from 1 to 12, 4 and 5 are the
@@ -338,32 +338,32 @@ Partial Public Class fclsFormMain
 
             Select Case Asc(strReadBuffer.Substring(3, 1))
                 Case 1
-                    strOcDate = "January"
+                    strMonth = "January"
                 Case 2
-                    strOcDate = "February"
+                    strMonth = "February"
                 Case 3
-                    strOcDate = "March"
+                    strMonth = "March"
                 Case 4
-                    strOcDate = "April"
+                    strMonth = "April"
                 Case 5
-                    strOcDate = "May"
+                    strMonth = "May"
                 Case 6
-                    strOcDate = "June"
+                    strMonth = "June"
                 Case 7
-                    strOcDate = "July"
+                    strMonth = "July"
                 Case 8
-                    strOcDate = "August"
+                    strMonth = "August"
                 Case 9
-                    strOcDate = "September"
+                    strMonth = "September"
                 Case 10
-                    strOcDate = "October"
+                    strMonth = "October"
                 Case 11
-                    strOcDate = "November"
+                    strMonth = "November"
                 Case 12
-                    strOcDate = "December"
+                    strMonth = "December"
             End Select
 
-            lblDate.Text = strDayOfWk & "  " & strOcDate & " " & CStr(bytByteB) & ", " & CStr(intYear)
+            lblDate.Text = strDayOfWk & "  " & strMonth & " " & bytByteB & ", " & intYear
             lblTime.Text = strHour & ":" & strMinute
 
             bytByteC = Asc(strReadBuffer.Substring(8, 1))
@@ -431,8 +431,8 @@ Partial Public Class fclsFormMain
         End If
 
         'Resets fault occurances
-        Dim bytSecond As Byte = 48 'Faults
-        Dim bytFirst As Byte = 13
+        Dim bytStartAddr As Byte = 48 'Faults
+        Dim bytRegisters As Byte = 13
         Dim blnUsePrevious As Boolean = True
         Try
             If mnuIDPrompt.Checked = True Then
@@ -443,15 +443,15 @@ Partial Public Class fclsFormMain
             gblnFileSave = False
 
             Dim strWrite As String
-            Dim today As Date = Date.Now
+            Dim dtmToday As Date = Date.Now
             ' set the date in the controller before writing fault occur
-            strWrite = Chr(CInt(today.DayOfWeek)) & Chr(today.Day) & vbNullChar & Chr(today.Month) &
-                            CharData(today.Year) & Chr(today.Hour) & Chr(today.Minute)
+            strWrite = Chr(dtmToday.DayOfWeek) & Chr(dtmToday.Day) & vbNullChar & Chr(dtmToday.Month) &
+                            CharData(dtmToday.Year) & Chr(dtmToday.Hour) & Chr(dtmToday.Minute)
             ' Padding to 26 characters with nulls fills the count fields, so writing this record
             ' sets every fault count to zero.
             strWrite = strWrite.PadRight(26, vbNullChar)
 
-            OmniSend(bytSecond, bytFirst, strWrite)
+            OmniSend(bytStartAddr, bytRegisters, strWrite)
             ' The prompt is turned off so the read-back below does not ask again. It is switched
             ' back on only if it was on when this handler started.
             mnuIDPrompt.Checked = False
@@ -474,12 +474,11 @@ Partial Public Class fclsFormMain
         ' job starts on page 1.
         Static intPage As Integer = 1
         With e
-            Dim Font As New System.Drawing.Font("Courier New", 10, System.Drawing.FontStyle.Regular)
+            Dim fntPage As New System.Drawing.Font("Courier New", 10, System.Drawing.FontStyle.Regular)
             Dim strPrint As String = ""
             ' Slots 0 to 17 are used. Slots 10 to 17 each list the outputs checked for one fault,
             ' and an unchecked row prints as empty.
-            Dim strModel(17) As String
-            Dim strCRLF As String = vbCrLf
+            Dim strReport(17) As String
 
             Select Case intPage
                 Case 1
@@ -487,173 +486,173 @@ Partial Public Class fclsFormMain
                     ' "8V". Any other model code leaves the model line blank.
                     Select Case gstrModel
                         Case "8"
-                            strModel(0) = "SV2008-S-S"
+                            strReport(0) = "SV2008-S-S"
                         Case "8v"
-                            strModel(0) = "SV2008-10v"
+                            strReport(0) = "SV2008-10v"
                         Case "15"
-                            strModel(0) = "SV2015-S-S"
+                            strReport(0) = "SV2015-S-S"
                         Case "15v"
-                            strModel(0) = "SV2015-10v"
+                            strReport(0) = "SV2015-10v"
                         Case "35"
-                            strModel(0) = "SV2035-S-S"
+                            strReport(0) = "SV2035-S-S"
                         Case "20"
-                            strModel(0) = "SV4020-S-S"
+                            strReport(0) = "SV4020-S-S"
                     End Select
-                    strModel(1) = nudMPoles.Value.ToString
+                    strReport(1) = nudMPoles.Value.ToString
 
-                    strModel(2) = If(mnuDuplex.Checked, "Enabled", "Disabled")
+                    strReport(2) = If(mnuDuplex.Checked, "Enabled", "Disabled")
 
                     Select Case True
-                        Case optHomeRet.Checked : strModel(3) = "Retract"
-                        Case optHomeExt.Checked : strModel(3) = "Extend"
+                        Case optHomeRet.Checked : strReport(3) = "Retract"
+                        Case optHomeExt.Checked : strReport(3) = "Extend"
                     End Select
 
-                    strModel(4) = If(chkResZero.Checked, "Disabled", "Enabled")
+                    strReport(4) = If(chkResZero.Checked, "Disabled", "Enabled")
 
                     Select Case True
-                        Case optHomeStall.Checked : strModel(5) = "Home to stall"
-                        Case optHomeLimit.Checked : strModel(5) = "Home to limit switch"
-                        Case optHomeStallLimit.Checked : strModel(5) = "Home to stall w/limit switch"
-                        Case optHomeLVDT.Checked : strModel(5) = "Home using LVDT feedback"
-                    End Select
-
-                    Select Case True
-                        Case opt4maRet.Checked : strModel(6) = "Retract"
-                        Case opt4maExt.Checked : strModel(6) = "Extend"
+                        Case optHomeStall.Checked : strReport(5) = "Home to stall"
+                        Case optHomeLimit.Checked : strReport(5) = "Home to limit switch"
+                        Case optHomeStallLimit.Checked : strReport(5) = "Home to stall w/limit switch"
+                        Case optHomeLVDT.Checked : strReport(5) = "Home using LVDT feedback"
                     End Select
 
                     Select Case True
-                        Case optFollow420.Checked : strModel(7) = optFollow420.Text
-                        Case optFollow10v.Checked : strModel(7) = optFollow10v.Text
+                        Case opt4maRet.Checked : strReport(6) = "Retract"
+                        Case opt4maExt.Checked : strReport(6) = "Extend"
+                    End Select
+
+                    Select Case True
+                        Case optFollow420.Checked : strReport(7) = optFollow420.Text
+                        Case optFollow10v.Checked : strReport(7) = optFollow10v.Text
                     End Select
 
                     ' When the 4-20 option is disabled, the command source is reported as direct
                     ' serial whatever option is checked.
-                    If optFollow420.Enabled = False Then strModel(7) = "direct serial"
+                    If optFollow420.Enabled = False Then strReport(7) = "direct serial"
 
                     Select Case True
-                        Case optFailRet.Checked : strModel(8) = "Full retract"
-                        Case optFailExt.Checked : strModel(8) = "Full extend"
-                        Case optFailHold.Checked : strModel(8) = "Hold position"
-                        Case optFailDisengage.Checked : strModel(8) = "Disengage"
+                        Case optFailRet.Checked : strReport(8) = "Full retract"
+                        Case optFailExt.Checked : strReport(8) = "Full extend"
+                        Case optFailHold.Checked : strReport(8) = "Hold position"
+                        Case optFailDisengage.Checked : strReport(8) = "Disengage"
                     End Select
 
                     If chkTorque.Checked Then
-                        strModel(9) = "go to torque mode w/warning"
+                        strReport(9) = "go to torque mode w/warning"
                     Else
-                        strModel(9) = "warning only"
+                        strReport(9) = "warning only"
                     End If
 
-                    If chkFltOutput11.Checked Then strModel(10) = "Fault relay, "
-                    If chkFltOutput12.Checked Then strModel(10) = strModel(10) & "TB2-5, "
-                    If chkFltOutput13.Checked Then strModel(10) = strModel(10) & "TB2-4"
-                    If chkFltOutput21.Checked Then strModel(11) = "Fault relay, "
-                    If chkFltOutput22.Checked Then strModel(11) = strModel(11) & "TB2-5, "
-                    If chkFltOutput23.Checked Then strModel(11) = strModel(11) & "TB2-4"
-                    If chkFltOutput31.Checked Then strModel(12) = "Fault relay, "
-                    If chkFltOutput32.Checked Then strModel(12) = strModel(12) & "TB2-5, "
-                    If chkFltOutput33.Checked Then strModel(12) = strModel(12) & "TB2-4"
-                    If chkFltOutput41.Checked Then strModel(13) = "Fault relay, "
-                    If chkFltOutput42.Checked Then strModel(13) = strModel(13) & "TB2-5, "
-                    If chkFltOutput43.Checked Then strModel(13) = strModel(13) & "TB2-4"
-                    If chkFltOutput51.Checked Then strModel(14) = "Fault relay, "
-                    If chkFltOutput52.Checked Then strModel(14) = strModel(14) & "TB2-5, "
-                    If chkFltOutput53.Checked Then strModel(14) = strModel(14) & "TB2-4"
-                    If chkFltOutput61.Checked Then strModel(15) = "Fault relay, "
-                    If chkFltOutput62.Checked Then strModel(15) = strModel(15) & "TB2-5, "
-                    If chkFltOutput63.Checked Then strModel(15) = strModel(15) & "TB2-4"
-                    If chkFltOutput71.Checked Then strModel(16) = "Fault relay, "
-                    If chkFltOutput72.Checked Then strModel(16) = strModel(16) & "TB2-5, "
-                    If chkFltOutput73.Checked Then strModel(16) = strModel(16) & "TB2-4"
-                    If chkFltOutput81.Checked Then strModel(17) = "Fault relay, "
-                    If chkFltOutput82.Checked Then strModel(17) = strModel(17) & "TB2-5, "
-                    If chkFltOutput83.Checked Then strModel(17) = strModel(17) & "TB2-4"
+                    If chkFltOutput11.Checked Then strReport(10) = "Fault relay, "
+                    If chkFltOutput12.Checked Then strReport(10) = strReport(10) & "TB2-5, "
+                    If chkFltOutput13.Checked Then strReport(10) = strReport(10) & "TB2-4"
+                    If chkFltOutput21.Checked Then strReport(11) = "Fault relay, "
+                    If chkFltOutput22.Checked Then strReport(11) = strReport(11) & "TB2-5, "
+                    If chkFltOutput23.Checked Then strReport(11) = strReport(11) & "TB2-4"
+                    If chkFltOutput31.Checked Then strReport(12) = "Fault relay, "
+                    If chkFltOutput32.Checked Then strReport(12) = strReport(12) & "TB2-5, "
+                    If chkFltOutput33.Checked Then strReport(12) = strReport(12) & "TB2-4"
+                    If chkFltOutput41.Checked Then strReport(13) = "Fault relay, "
+                    If chkFltOutput42.Checked Then strReport(13) = strReport(13) & "TB2-5, "
+                    If chkFltOutput43.Checked Then strReport(13) = strReport(13) & "TB2-4"
+                    If chkFltOutput51.Checked Then strReport(14) = "Fault relay, "
+                    If chkFltOutput52.Checked Then strReport(14) = strReport(14) & "TB2-5, "
+                    If chkFltOutput53.Checked Then strReport(14) = strReport(14) & "TB2-4"
+                    If chkFltOutput61.Checked Then strReport(15) = "Fault relay, "
+                    If chkFltOutput62.Checked Then strReport(15) = strReport(15) & "TB2-5, "
+                    If chkFltOutput63.Checked Then strReport(15) = strReport(15) & "TB2-4"
+                    If chkFltOutput71.Checked Then strReport(16) = "Fault relay, "
+                    If chkFltOutput72.Checked Then strReport(16) = strReport(16) & "TB2-5, "
+                    If chkFltOutput73.Checked Then strReport(16) = strReport(16) & "TB2-4"
+                    If chkFltOutput81.Checked Then strReport(17) = "Fault relay, "
+                    If chkFltOutput82.Checked Then strReport(17) = strReport(17) & "TB2-5, "
+                    If chkFltOutput83.Checked Then strReport(17) = strReport(17) & "TB2-4"
 
 
-                    strPrint = "<- Unit information ->" & strCRLF
-                    strPrint = strPrint & " Model number          : " & strModel(0) & strCRLF
-                    strPrint = strPrint & " Firmware version      : " & lblVersion.Text & strCRLF
-                    strPrint = strPrint & " Unit ID number        : " & txtIDNumber.Text & strCRLF
-                    strPrint = strPrint & " Valve stroke(in)      : " & txtStroke.Text & strCRLF
-                    strPrint = strPrint & " Screw lead            : " & txtLead.Text & strCRLF
-                    strPrint = strPrint & " Motor poles           : " & strModel(1) & strCRLF
-                    strPrint = strPrint & " Duplex operation      : " & strModel(2) & strCRLF
-                    strPrint = strPrint & strCRLF
-                    strPrint = strPrint & "<- Tuning Setup ->" & strCRLF
-                    strPrint = strPrint & " Extend speed(in/sec)  : " & lblSpdExt.Text & strCRLF
-                    strPrint = strPrint & " Retract speed(in/sec) : " & lblSpdRet.Text & strCRLF
-                    strPrint = strPrint & " Motor current(amp)    : " & lblCurrentPeak.Text & strCRLF
-                    strPrint = strPrint & " Accel rate(sec)       : " & lblAccel.Text & strCRLF
-                    strPrint = strPrint & " Power on delay(sec)   : " & lblPwrOnDelay.Text & strCRLF
-                    strPrint = strPrint & " Prop. gain(%)         : " & lblGainProp.Text & strCRLF
-                    strPrint = strPrint & " Intg. gain(%)         : " & lblGainIntg.Text & strCRLF
-                    strPrint = strPrint & " Derv. gain(%)         : " & lblGainDerv.Text & strCRLF
-                    strPrint = strPrint & " Gain scaling(%)       : " & lblGainScale.Text & strCRLF
-                    strPrint = strPrint & " Deadband((+/-)%)      : " & lblDeadband.Text & strCRLF
-                    strPrint = strPrint & " Offset((+/-)%)        : " & lblOffset.Text & strCRLF
-                    strPrint = strPrint & strCRLF
-                    strPrint = strPrint & "<- Home Setup ->" & strCRLF
-                    strPrint = strPrint & " Home direction        : " & strModel(3) & strCRLF
-                    strPrint = strPrint & " Home offset(in)       : " & lblOffsetHome.Text & strCRLF
-                    strPrint = strPrint & " Use resolver 0 offset : " & strModel(4) & strCRLF
-                    strPrint = strPrint & " Home mode             : " & strModel(5) & strCRLF
-                    strPrint = strPrint & " Home current(amp)     : " & lblCurrentHome.Text & strCRLF
-                    strPrint = strPrint & " Home speed(in/sec)    : " & lblSpdHome.Text & strCRLF
-                    strPrint = strPrint & " LVDT retract position : " & lblPositionRet.Text & strCRLF
-                    strPrint = strPrint & " LVDT extend position  : " & lblPositionExt.Text & strCRLF
-                    strPrint = strPrint & strCRLF
-                    strPrint = strPrint & "<- Command Setup ->" & strCRLF
-                    strPrint = strPrint & " Command direction     : " & strModel(6) & strCRLF
-                    strPrint = strPrint & " Command source        :" & strModel(7) & strCRLF
-                    strPrint = strPrint & " LOC fail position     : " & strModel(8) & strCRLF
-                    strPrint = strPrint & " LOC move speed(in/sec): " & lblSpdMoveLOR.Text & strCRLF
-                    strPrint = strPrint & " Emergency position(in): " & lblPositionEmg.Text & strCRLF
-                    strPrint = strPrint & " Upper travel cutoff   : " & lblCutoffUT.Text & strCRLF
-                    strPrint = strPrint & " Lower travel cutoff   : " & lblCutoffLT.Text & strCRLF
-                    strPrint = strPrint & " Seating current       : " & lblCurrentSeat.Text & strCRLF
-                    strPrint = strPrint & " Travel cutoff exceeded: " & strModel(9) & strCRLF
-                    strPrint = strPrint & strCRLF
-                    strPrint = strPrint & "<- Fault Setup ->" & strCRLF
-                    strPrint = strPrint & " Following error(%)    : " & lblFollowError.Text & strCRLF
-                    strPrint = strPrint & " Fault delay(sec)      : " & lblFaultDelay.Text & strCRLF
-                    strPrint = strPrint & strCRLF
-                    strPrint = strPrint & "< Fault Output Assignment >" & strCRLF
-                    strPrint = strPrint & " Overload after 1 sec  : " & strModel(10) & strCRLF
-                    strPrint = strPrint & " Watchdog timer        : " & strModel(11) & strCRLF
-                    strPrint = strPrint & " Upper travel cutoff   : " & strModel(12) & strCRLF
-                    strPrint = strPrint & " Lower travel cutoff   : " & strModel(13) & strCRLF
-                    strPrint = strPrint & " Following error       : " & strModel(14) & strCRLF
-                    strPrint = strPrint & " Heatsink overtemp.    : " & strModel(15) & strCRLF
-                    strPrint = strPrint & " Loss of LVDT feedback : " & strModel(16) & strCRLF
-                    strPrint = strPrint & " Loss of reference     : " & strModel(17) & strCRLF
+                    strPrint = "<- Unit information ->" & vbCrLf
+                    strPrint = strPrint & " Model number          : " & strReport(0) & vbCrLf
+                    strPrint = strPrint & " Firmware version      : " & lblVersion.Text & vbCrLf
+                    strPrint = strPrint & " Unit ID number        : " & txtIDNumber.Text & vbCrLf
+                    strPrint = strPrint & " Valve stroke(in)      : " & txtStroke.Text & vbCrLf
+                    strPrint = strPrint & " Screw lead            : " & txtLead.Text & vbCrLf
+                    strPrint = strPrint & " Motor poles           : " & strReport(1) & vbCrLf
+                    strPrint = strPrint & " Duplex operation      : " & strReport(2) & vbCrLf
+                    strPrint = strPrint & vbCrLf
+                    strPrint = strPrint & "<- Tuning Setup ->" & vbCrLf
+                    strPrint = strPrint & " Extend speed(in/sec)  : " & lblSpdExt.Text & vbCrLf
+                    strPrint = strPrint & " Retract speed(in/sec) : " & lblSpdRet.Text & vbCrLf
+                    strPrint = strPrint & " Motor current(amp)    : " & lblCurrentPeak.Text & vbCrLf
+                    strPrint = strPrint & " Accel rate(sec)       : " & lblAccel.Text & vbCrLf
+                    strPrint = strPrint & " Power on delay(sec)   : " & lblPwrOnDelay.Text & vbCrLf
+                    strPrint = strPrint & " Prop. gain(%)         : " & lblGainProp.Text & vbCrLf
+                    strPrint = strPrint & " Intg. gain(%)         : " & lblGainIntg.Text & vbCrLf
+                    strPrint = strPrint & " Derv. gain(%)         : " & lblGainDerv.Text & vbCrLf
+                    strPrint = strPrint & " Gain scaling(%)       : " & lblGainScale.Text & vbCrLf
+                    strPrint = strPrint & " Deadband((+/-)%)      : " & lblDeadband.Text & vbCrLf
+                    strPrint = strPrint & " Offset((+/-)%)        : " & lblOffset.Text & vbCrLf
+                    strPrint = strPrint & vbCrLf
+                    strPrint = strPrint & "<- Home Setup ->" & vbCrLf
+                    strPrint = strPrint & " Home direction        : " & strReport(3) & vbCrLf
+                    strPrint = strPrint & " Home offset(in)       : " & lblOffsetHome.Text & vbCrLf
+                    strPrint = strPrint & " Use resolver 0 offset : " & strReport(4) & vbCrLf
+                    strPrint = strPrint & " Home mode             : " & strReport(5) & vbCrLf
+                    strPrint = strPrint & " Home current(amp)     : " & lblCurrentHome.Text & vbCrLf
+                    strPrint = strPrint & " Home speed(in/sec)    : " & lblSpdHome.Text & vbCrLf
+                    strPrint = strPrint & " LVDT retract position : " & lblPositionRet.Text & vbCrLf
+                    strPrint = strPrint & " LVDT extend position  : " & lblPositionExt.Text & vbCrLf
+                    strPrint = strPrint & vbCrLf
+                    strPrint = strPrint & "<- Command Setup ->" & vbCrLf
+                    strPrint = strPrint & " Command direction     : " & strReport(6) & vbCrLf
+                    strPrint = strPrint & " Command source        :" & strReport(7) & vbCrLf
+                    strPrint = strPrint & " LOC fail position     : " & strReport(8) & vbCrLf
+                    strPrint = strPrint & " LOC move speed(in/sec): " & lblSpdMoveLOR.Text & vbCrLf
+                    strPrint = strPrint & " Emergency position(in): " & lblPositionEmg.Text & vbCrLf
+                    strPrint = strPrint & " Upper travel cutoff   : " & lblCutoffUT.Text & vbCrLf
+                    strPrint = strPrint & " Lower travel cutoff   : " & lblCutoffLT.Text & vbCrLf
+                    strPrint = strPrint & " Seating current       : " & lblCurrentSeat.Text & vbCrLf
+                    strPrint = strPrint & " Travel cutoff exceeded: " & strReport(9) & vbCrLf
+                    strPrint = strPrint & vbCrLf
+                    strPrint = strPrint & "<- Fault Setup ->" & vbCrLf
+                    strPrint = strPrint & " Following error(%)    : " & lblFollowError.Text & vbCrLf
+                    strPrint = strPrint & " Fault delay(sec)      : " & lblFaultDelay.Text & vbCrLf
+                    strPrint = strPrint & vbCrLf
+                    strPrint = strPrint & "< Fault Output Assignment >" & vbCrLf
+                    strPrint = strPrint & " Overload after 1 sec  : " & strReport(10) & vbCrLf
+                    strPrint = strPrint & " Watchdog timer        : " & strReport(11) & vbCrLf
+                    strPrint = strPrint & " Upper travel cutoff   : " & strReport(12) & vbCrLf
+                    strPrint = strPrint & " Lower travel cutoff   : " & strReport(13) & vbCrLf
+                    strPrint = strPrint & " Following error       : " & strReport(14) & vbCrLf
+                    strPrint = strPrint & " Heatsink overtemp.    : " & strReport(15) & vbCrLf
+                    strPrint = strPrint & " Loss of LVDT feedback : " & strReport(16) & vbCrLf
+                    strPrint = strPrint & " Loss of reference     : " & strReport(17) & vbCrLf
 
-                    .Graphics.DrawString(strPrint, Font, Brushes.Black, 20, 30)
+                    .Graphics.DrawString(strPrint, fntPage, Brushes.Black, 20, 30)
                     ' Page 1 asks for a second page, which prints the fault counts and comments.
                     .HasMorePages = True
                     intPage = intPage + 1
 
                 Case 2
-                    strPrint = strPrint & "< Fault Occurence Count >" & strCRLF
+                    strPrint = strPrint & "< Fault Occurence Count >" & vbCrLf
                     ' The reset date and counts come from the labels as last read, not from the
                     ' drive at print time.
-                    strPrint = strPrint & " Last count reset      : " & lblDate.Text & " " & lblTime.Text & strCRLF
-                    strPrint = strPrint & " " & lstFaultOc.Items(0).ToString & strCRLF
-                    strPrint = strPrint & " " & lstFaultOc.Items(1).ToString & strCRLF
-                    strPrint = strPrint & " " & lstFaultOc.Items(2).ToString & strCRLF
-                    strPrint = strPrint & " " & lstFaultOc.Items(3).ToString & strCRLF
-                    strPrint = strPrint & " " & lstFaultOc.Items(4).ToString & strCRLF
-                    strPrint = strPrint & " " & lstFaultOc.Items(5).ToString & strCRLF
-                    strPrint = strPrint & " " & lstFaultOc.Items(6).ToString & strCRLF
-                    strPrint = strPrint & " " & lstFaultOc.Items(7).ToString & strCRLF
-                    strPrint = strPrint & " " & lstFaultOc.Items(8).ToString & strCRLF
-                    strPrint = strPrint & strCRLF
-                    strPrint = strPrint & "Comments:" & strCRLF
-                    strPrint = strPrint & txtComments.Text & strCRLF
-                    .Graphics.DrawString(strPrint, Font, Brushes.Black, 20, 50)
+                    strPrint = strPrint & " Last count reset      : " & lblDate.Text & " " & lblTime.Text & vbCrLf
+                    strPrint = strPrint & " " & lstFaultOc.Items(0).ToString & vbCrLf
+                    strPrint = strPrint & " " & lstFaultOc.Items(1).ToString & vbCrLf
+                    strPrint = strPrint & " " & lstFaultOc.Items(2).ToString & vbCrLf
+                    strPrint = strPrint & " " & lstFaultOc.Items(3).ToString & vbCrLf
+                    strPrint = strPrint & " " & lstFaultOc.Items(4).ToString & vbCrLf
+                    strPrint = strPrint & " " & lstFaultOc.Items(5).ToString & vbCrLf
+                    strPrint = strPrint & " " & lstFaultOc.Items(6).ToString & vbCrLf
+                    strPrint = strPrint & " " & lstFaultOc.Items(7).ToString & vbCrLf
+                    strPrint = strPrint & " " & lstFaultOc.Items(8).ToString & vbCrLf
+                    strPrint = strPrint & vbCrLf
+                    strPrint = strPrint & "Comments:" & vbCrLf
+                    strPrint = strPrint & txtComments.Text & vbCrLf
+                    .Graphics.DrawString(strPrint, fntPage, Brushes.Black, 20, 50)
                     .HasMorePages = False
                     intPage = 1
             End Select
-            Font.Dispose()
+            fntPage.Dispose()
         End With
     End Sub
 #End Region
@@ -676,7 +675,7 @@ Partial Public Class fclsFormMain
         End With
     End Sub
 
-    Private Sub opt4maExt_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles opt4maExt.Click, opt4maRet.Click, optFailDisengage.Click, optFailExt.Click, optFailHold.Click, optFailRet.Click, optHomeExt.Click, optHomeRet.Click, optHomeLVDT.Click, optHomeLimit.Click, optHomeStall.Click, optHomeStallLimit.Click, optFollow10v.Click, optFollow420.Click
+    Private Sub optSetting_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles opt4maExt.Click, opt4maRet.Click, optFailDisengage.Click, optFailExt.Click, optFailHold.Click, optFailRet.Click, optHomeExt.Click, optHomeRet.Click, optHomeLVDT.Click, optHomeLimit.Click, optHomeStall.Click, optHomeStallLimit.Click, optFollow10v.Click, optFollow420.Click
         ChangeIndicator()
         Select Case True
             Case CType(sender, Control).Parent Is gpbHomeMode
@@ -721,14 +720,14 @@ Partial Public Class fclsFormMain
     End Sub
 
     Private Sub txtLead_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtLead.LostFocus
-        Dim bytAddress As Byte
+        Dim bytIndex As Byte
         Dim sngText As Single
         ' Val reads a non-numeric entry as 0, so "abc" becomes "0.000" and "0.2" becomes "0.200".
-        sngText = CSng(Val(txtLead.Text))
+        sngText = Val(txtLead.Text)
         txtLead.Text = Format(sngText, "0.000")
         ' The four speed settings depend on the lead and are recomputed after every edit.
-        For bytAddress = 1 To 4
-            AllSpeedHsb(bytAddress)
+        For bytIndex = 1 To 4
+            AllSpeedHsb(bytIndex)
         Next
         ' ResetColor runs with gblnReset False, and the flag is left True afterward.
         gblnReset = False
@@ -743,8 +742,8 @@ Partial Public Class fclsFormMain
         ' sets the shared flags and gstrRxd that the polling code reads.
         If srlPort.IsOpen = False Then Exit Sub
         If e.EventType = IO.Ports.SerialData.Eof Then Exit Sub
-        Dim bytCRC As Byte
-        Dim strCkLo As String = ""
+        Dim bytCRCPos As Byte
+        Dim strCRCCalc As String = ""
         ' The reply is handled only when the buffered byte count equals ReceivedBytesThreshold
         ' exactly. A shorter or longer buffer is left unread here, so the expected reply length
         ' must be set in the threshold before each request.
@@ -760,12 +759,12 @@ Partial Public Class fclsFormMain
             ' The last two characters of the reply are the CRC. The checked text starts after the
             ' first gbytEcho characters and stops before the CRC. For example, with a threshold of
             ' 9 and gbytEcho 4, the CRC is at positions 7 to 8 and characters 4 to 6 are checked.
-            bytCRC = CByte(gstrRxd.Length - 2)
-            Dim strCkHi As String = gstrRxd.Substring(bytCRC, 2)
-            Dim strString As String = gstrRxd.Substring(0 + gbytEcho, bytCRC - gbytEcho)
-            CRC16(strString, strCkLo)
+            bytCRCPos = gstrRxd.Length - 2
+            Dim strCRCRx As String = gstrRxd.Substring(bytCRCPos, 2)
+            Dim strChecked As String = gstrRxd.Substring(gbytEcho, bytCRCPos - gbytEcho)
+            CRC16(strChecked, strCRCCalc)
 
-            If strCkHi <> strCkLo Then
+            If strCRCRx <> strCRCCalc Then
                 gblnOkCRC = False
             Else
                 gblnOkCRC = True

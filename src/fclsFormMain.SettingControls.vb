@@ -236,7 +236,6 @@ Partial Public Class fclsFormMain
         txtComments.Text = ""
     End Sub
     Private Sub fclsFormMain_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        Dim blnSelect As Boolean = True
         If gblnSaved = False Then
             Select Case MessageBox.Show("Control values have changed, save before exiting?", "Confirm Exit", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
                 Case Windows.Forms.DialogResult.Yes
@@ -250,7 +249,7 @@ Partial Public Class fclsFormMain
                 Case Windows.Forms.DialogResult.Cancel
                     e.Cancel = True
             End Select
-        ElseIf gblnSaved = blnSelect Then
+        Else
             Select Case MessageBox.Show("Are you sure?", "Confirm Exit", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
                 Case Windows.Forms.DialogResult.Yes
                     e.Cancel = False
@@ -260,7 +259,7 @@ Partial Public Class fclsFormMain
         End If
     End Sub
     Private Sub fclsFormMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim intIndex As Byte
+        Dim bytIndex As Byte
 
         Call InitRead()
         gblnNeeded = True
@@ -278,10 +277,10 @@ Partial Public Class fclsFormMain
         gstrModel = "8"
         optFollow10v.Text = " Follow external -10v to +10v"
         'create disable controls
-        For intIndex = 1 To 3
+        For bytIndex = 1 To 3
             ' Index 1 is peak, 2 is home and 3 is seat, matching the ValueChanged handlers that
             ' call AllCurrentHsb.
-            Call AllCurrentHsb(intIndex)
+            Call AllCurrentHsb(bytIndex)
         Next
         Call ResetColor()
         ' Chr builds characters 128 to 255 through the ANSI code page of the current culture, and
@@ -811,7 +810,7 @@ Partial Public Class fclsFormMain
     ''' Sends one setting: version S its register (DataDownload's order), version R its parameter
     ''' (OldDataDL's numbering) through SingleSend.
     ''' </summary>
-    Private Sub lblSpdExt_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles lblSpdExt.DoubleClick, lblSpdHome.DoubleClick, lblSpdMoveLOR.DoubleClick, lblSpdRet.DoubleClick, lblPositionEmg.DoubleClick, lblPwrOnDelay.DoubleClick, lblGainScale.DoubleClick, lblOffset.DoubleClick, lblOffsetHome.DoubleClick
+    Private Sub lblSetting_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles lblSpdExt.DoubleClick, lblSpdHome.DoubleClick, lblSpdMoveLOR.DoubleClick, lblSpdRet.DoubleClick, lblPositionEmg.DoubleClick, lblPwrOnDelay.DoubleClick, lblGainScale.DoubleClick, lblOffset.DoubleClick, lblOffsetHome.DoubleClick
         Dim lblSetting As Label = CType(sender, Label)
         Dim bytRegister As Byte
         Dim intIndex As Integer
