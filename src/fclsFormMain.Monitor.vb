@@ -90,9 +90,9 @@ Partial Public Class fclsFormMain
                 srlPort.Write(strMonCmd)
                 ' The reply window is 0.1 s, measured with the seconds-since-midnight Timer.
                 dblEndTime = DateAndTime.Timer + 0.1
-                ' Busy-waits until exactly intReplyLength bytes are buffered or the window passes. The
-                ' test is equality, so a reply longer than intReplyLength waits out the full window. The
-                ' UI handles no messages during the wait.
+                ' Busy-waits until exactly intReplyLength bytes are buffered or the window passes.
+                ' The test is equality, so a reply longer than intReplyLength waits out the full
+                ' window. The UI handles no messages during the wait.
                 Do
                 Loop Until srlPort.BytesToRead = intReplyLength Or DateAndTime.Timer > dblEndTime Or DateAndTime.Timer < dblEndTime - 1
                 strBuff = srlPort.ReadExisting
@@ -150,9 +150,9 @@ Partial Public Class fclsFormMain
                     Dim strVal As String
                     ' These are the 24 data bytes after the 3 header bytes. Each field below takes
                     ' 2 characters, high byte first, and is decoded only when it differs from the
-                    ' copy kept in strLastVal. strLastVal entries start as Nothing, which never equals a
-                    ' 2-character string, so every field is shown on the first reply. strLastVal(0) is
-                    ' not used.
+                    ' copy kept in strLastVal. strLastVal entries start as Nothing, which never
+                    ' equals a 2-character string, so every field is shown on the first reply.
+                    ' strLastVal(0) is not used.
                     strPosVal = strBuff.Substring(3, 24)
                     strVal = strPosVal.Substring(0, 2)
 
